@@ -37,6 +37,15 @@ Public Class AFGPort
         Loop
     End Sub
 
+    ''' <summary>
+    ''' What has arrived, or "" at once when nothing has: Mono's SerialPort.ReadExisting waits for
+    ''' a byte when its buffer is empty.
+    ''' </summary>
+    Public Shadows Function ReadExisting() As String
+        If BytesToRead = 0 Then Return ""
+        Return MyBase.ReadExisting()
+    End Function
+
     Public Sub Disconnect()
         If IsOpen Then Close()
     End Sub
