@@ -59,7 +59,7 @@ Partial Public Class MDIParentForm
             IsSendOK = False
             ' The value passes through Single, so it keeps only about 7 significant digits before
             ' it is sent and stored.
-            AFG.SendCMD(Channel + "swep:time " & Convert.ToSingle(SweepnumSWPTime.Value) * sweTimeUnit)
+            AFG.SendCMD(Channel + "sweep:time " & Convert.ToSingle(SweepnumSWPTime.Value) * sweTimeUnit)
 
             If Me.TabControl1.SelectedIndex = 0 Then
                 ' The stored time is the computed value, not a read-back from the instrument.
@@ -599,7 +599,7 @@ Partial Public Class MDIParentForm
                 ' Setting SelectedIndex below raises the source box event, and the cleared guard
                 ' keeps that event from acting.
                 AFG.SendCMD(Channel + "burst:ncyc INF")
-                Burst1.Source = "MAN"
+                If TabControl1.SelectedIndex = 0 Then Burst1.Source = "MAN" Else Burst2.Source = "MAN"
                 ' Index 2 of the source list is MAN.
                 BurstcobSource.SelectedIndex = 2
                 BurstnumPeriod.Enabled = False

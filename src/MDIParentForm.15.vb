@@ -378,7 +378,7 @@ Partial Public Class MDIParentForm
     ''' <summary>
     ''' Opens mdiMain modally, owned by this form, only while connected.
     ''' </summary>
-    Private Sub ARBToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ARBToolStripButton.Click, Button1.Click
+    Private Sub ARBToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ARBToolStripButton.Click, ARBToolStripMenuItem.Click, Button1.Click
         If IsConnect Then
             mdiMain.ShowDialog(Me)
         End If

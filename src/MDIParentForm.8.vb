@@ -342,7 +342,7 @@ Partial Public Class MDIParentForm
     Public Sub AbleARB()
     End Sub
 
-    Private Sub ShowNewForm(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowNewForm(ByVal sender As Object, ByVal e As EventArgs) Handles NewToolStripMenuItem.Click, NewToolStripButton.Click
         ' Create a new instance of the form to be created.
 
         Dim ChildForm As New System.Windows.Forms.Form
@@ -363,7 +363,7 @@ Partial Public Class MDIParentForm
     '' Inputs: 	    none
     '' Outputs: 	none
     ''------------------------------------------------------------------------------------------
-    Private Sub OpenFile(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenFile(ByVal sender As Object, ByVal e As EventArgs) Handles OpenToolStripMenuItem.Click, OpenToolStripButton.Click
         Dim OpenFileDialog As New OpenFileDialog
         OpenFileDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         OpenFileDialog.Filter = "文本文件(*.txt)|*.txt|所有文件(*.*)|*.*"
@@ -378,7 +378,7 @@ Partial Public Class MDIParentForm
     '' Inputs: 	    none
     '' Outputs: 	none
     ''------------------------------------------------------------------------------------------
-    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveAsToolStripMenuItem.Click, SaveToolStripButton.Click
         Dim SaveFileDialog As New SaveFileDialog
         SaveFileDialog.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         SaveFileDialog.Filter = "文本文件(*.txt)|*.txt|所有文件(*.*)|*.*"
@@ -393,7 +393,7 @@ Partial Public Class MDIParentForm
     '' Inputs: 	    none
     '' Outputs: 	none
     ''------------------------------------------------------------------------------------------
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
     ''--------------------------------------------------------------------------------------------

@@ -107,13 +107,14 @@ Partial Class MDIParentForm
         Dim StringTemp As String
         Dim StringTemp1 As String
         Dim StringTemp2 As String
+        Dim ChBurst As BurstSettings = If(TabControl1.SelectedIndex = 0, Burst1, Burst2)
         If IsSendOK = True Then
             IsSendOK = False
             Select Case BurstcobSource.SelectedIndex
                 Case 0
-                    AFG.SendCMD(Channel & "burst:trig;sour IMM")
+                    AFG.SendCMD(Channel & "burst:trig:sour IMM")
                     ' The IMM command is recorded as "INT".
-                    Burst1.Source = "INT"
+                    ChBurst.Source = "INT"
                     CheckBox1.Checked = False
                     BurstcobEXT.Visible = False
                     BurstnumPeriod.Enabled = True
@@ -121,25 +122,25 @@ Partial Class MDIParentForm
                     BurstnumDelay.Enabled = True
                     BurstcobDelay.Enabled = True
 
-                    AFG.SendQuery("sour1:burst:int:per?", StringTemp1)
+                    AFG.SendQuery(Channel & "burst:int:per?", StringTemp1)
 
                     ' The period is shown as returned with unit entry 2, and the delay with entry
                     ' 3.
                     BurstcobPeriod.SelectedIndex = 2
                     BurstnumPeriod.Value = Val(StringTemp1)
-                    Burst1.Period = Val(StringTemp1)
+                    ChBurst.Period = Val(StringTemp1)
 
                     AFG.Delay(200)
 
-                    AFG.SendQuery("sour1:burst:trig:del?", StringTemp)
+                    AFG.SendQuery(Channel & "burst:trig:del?", StringTemp)
                     BurstcobDelay.SelectedIndex = 3
                     BurstnumDelay.Value = Val(StringTemp)
-                    Burst1.Delay = Val(StringTemp)
+                    ChBurst.Delay = Val(StringTemp)
                     AFG.Delay(200)
 
                 Case 1
-                    AFG.SendCMD(Channel & "burst:trig;sour EXT")
-                    Burst1.Source = "EXT"
+                    AFG.SendCMD(Channel & "burst:trig:sour EXT")
+                    ChBurst.Source = "EXT"
                     ' External trigger disables the period and delay controls. Manual trigger,
                     ' below, keeps only the delay enabled.
                     BurstnumPeriod.Enabled = False
@@ -147,7 +148,7 @@ Partial Class MDIParentForm
                     BurstnumDelay.Enabled = False
                     BurstcobDelay.Enabled = False
                     BurstcobEXT.Visible = True
-                    AFG.SendQuery("sour1:burs:trig:slop?", StringTemp2)
+                    AFG.SendQuery(Channel & "burs:trig:slop?", StringTemp2)
 
                     AFG.Delay(200)
                     StringTemp = StringTemp2.Trim
@@ -158,21 +159,22 @@ Partial Class MDIParentForm
                     ElseIf StringTemp = "NEG" Then
                         BurstcobEXT.SelectedIndex = 1
                     End If
-                    Burst1.SourceEXT = BurstcobEXT.Text
+                    ChBurst.SourceEXT = BurstcobEXT.Text
                 Case 2
-                    AFG.SendCMD(Channel & "burst:trig;sour MAN")
-                    Burst1.Source = "MAN"
+                    AFG.SendCMD(Channel & "burst:trig:sour MAN")
+                    ChBurst.Source = "MAN"
                     BurstnumPeriod.Enabled = False
                     BurstcobPeriod.Enabled = False
                     BurstnumDelay.Enabled = True
                     BurstcobDelay.Enabled = True
                     BurstcobEXT.Visible = False
-                    AFG.SendQuery("sour1:burs:trig:del?", StringTemp)
+                    AFG.SendQuery(Channel & "burs:trig:del?", StringTemp)
                     BurstcobDelay.SelectedIndex = 3
                     BurstnumDelay.Value = Val(StringTemp)
-                    Burst1.Delay = Val(StringTemp)
+                    ChBurst.Delay = Val(StringTemp)
                     AFG.Delay(200)
             End Select
+            If TabControl1.SelectedIndex = 0 Then Burst1 = ChBurst Else Burst2 = ChBurst
             IsSendOK = True
         End If
     End Sub
