@@ -17,7 +17,7 @@ Partial Public Class MDIParentForm
                 ' This compares against the load stored before the switch, so the assignment to
                 ' OUTPutLoad must stay after it. Picking the same load again does not rescale
                 ' twice.
-                If ChannelOne.OUTPutLoad = "INF" Then
+                If ChannelOne.OUTPutLoad = "High Z" Then
                     ' Amplitude and offset shown for the default load are half those shown for
                     ' INF, for example 6 at INF becomes 3. Only the display and the stored copy
                     ' change; no amplitude or offset command is sent.
@@ -26,17 +26,17 @@ Partial Public Class MDIParentForm
                     ChannelOne.Offset = ChannelOne.Offset / 2
                     ChannelOne.Ampl = ChannelOne.Ampl / 2
                 End If
-                ChannelOne.OUTPutLoad = "DEF"
+                ChannelOne.OUTPutLoad = "50 OHM"
             Else
                 AFG.SendCMD("output1:load INF")
-                If ChannelOne.OUTPutLoad = "DEF" Then
+                If ChannelOne.OUTPutLoad = "50 OHM" Then
                     ' Going from DEF to INF doubles them instead, for example 3 becomes 6.
                     Ch1AmplNum.Value = Ch1AmplNum.Value * 2
                     Ch1DCNum.Value = Ch1DCNum.Value * 2
                     ChannelOne.Offset = ChannelOne.Offset * 2
                     ChannelOne.Ampl = ChannelOne.Ampl * 2
                 End If
-                ChannelOne.OUTPutLoad = "INF"
+                ChannelOne.OUTPutLoad = "High Z"
             End If
 
             IsSendOK = True
@@ -372,22 +372,22 @@ Partial Public Class MDIParentForm
                 AFG.SendCMD("output2:load DEF")
                 ' Same rule as channel 1: the old load is tested before it is overwritten, and
                 ' only the display and stored values are rescaled by 2.
-                If ChannelTwo.OUTPutLoad = "INF" Then
+                If ChannelTwo.OUTPutLoad = "High Z" Then
                     Ch2AmplNum.Value = Ch2AmplNum.Value / 2
                     Ch2DCNum.Value = Ch2DCNum.Value / 2
                     ChannelTwo.Offset = ChannelTwo.Offset / 2
                     ChannelTwo.Ampl = ChannelTwo.Ampl / 2
                 End If
-                ChannelTwo.OUTPutLoad = "DEF"
+                ChannelTwo.OUTPutLoad = "50 OHM"
             Else
                 AFG.SendCMD("output2:load INF")
-                If ChannelTwo.OUTPutLoad = "DEF" Then
+                If ChannelTwo.OUTPutLoad = "50 OHM" Then
                     Ch2AmplNum.Value = Ch2AmplNum.Value * 2
                     Ch2DCNum.Value = Ch2DCNum.Value * 2
                     ChannelTwo.Offset = ChannelTwo.Offset * 2
                     ChannelTwo.Ampl = ChannelTwo.Ampl * 2
                 End If
-                ChannelTwo.OUTPutLoad = "INF"
+                ChannelTwo.OUTPutLoad = "High Z"
             End If
             IsSendOK = True
         End If

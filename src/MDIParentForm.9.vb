@@ -379,18 +379,28 @@ Partial Class MDIParentForm
             Select Case Ch1cobAmpl.SelectedIndex
 
                 Case 0
+                    Ch1AmplNum.Maximum = 22.21
+                    Ch1AmplNum.Minimum = -57.78
                     Ch1AmplNum.Value = ChannelOne.Ampl * 2.397
                     AmplUnitcount = 0.41718814
                 Case 1
+                    Ch1AmplNum.Maximum = 2886
+                    Ch1AmplNum.Minimum = 0.3
                     Ch1AmplNum.Value = ChannelOne.Ampl * 353.5
                     AmplUnitcount = 0.0028288544
                 Case 2
+                    Ch1AmplNum.Maximum = 2.886
+                    Ch1AmplNum.Minimum = 0.0003
                     Ch1AmplNum.Value = ChannelOne.Ampl * 0.3535
                     AmplUnitcount = 2.8288543
                 Case 3
+                    Ch1AmplNum.Maximum = 10000
+                    Ch1AmplNum.Minimum = 1
                     Ch1AmplNum.Value = ChannelOne.Ampl * 1000
                     AmplUnitcount = 0.001
                 Case 4
+                    Ch1AmplNum.Maximum = 10
+                    Ch1AmplNum.Minimum = 0.001
                     Ch1AmplNum.Value = ChannelOne.Ampl
                     AmplUnitcount = 1
 
