@@ -23,7 +23,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job02_ConnectReadsBothChannelsFromTheInstrument()
-        Prepare("sour2:func squ", "sour2:freq 2500", "sour1:sweep:stat on", "outp2 on")
+        Prepare("sour2:func squ", "sour2:freq 2500", "sour2:fm:stat on", "sour1:sweep:stat on", "outp2 on")
         Assert.StartsWith("Connected", Connect())
         Assert.True(IsConnect)
         Assert.True(Main.TabControl1.Enabled And Main.TabControl2.Enabled And Main.SendCommandsToolStripMenuItem.Enabled)
@@ -33,6 +33,7 @@ Public Class JobTests
         Assert.True(ChannelTwo.Output)
         Assert.Equal(2, Main.TabControl2.SelectedIndex)
         Assert.True(Sweep1.State)
+        Assert.Equal({"FM", "0"}, {Mod2.State, Query("sour1:fm:stat?")})
     End Sub
 
     <Fact>
