@@ -1286,7 +1286,7 @@ Partial Class MDIParentForm
         Me.ARBnumRate.Increment = New Decimal(New Integer() {0, 0, 0, 0})
         Me.ARBnumRate.InterceptArrowKeys = False
         Me.ARBnumRate.Location = New System.Drawing.Point(81, 131)
-        Me.ARBnumRate.Maximum = New Decimal(New Integer() {500000, 0, 0, 0})
+        Me.ARBnumRate.Maximum = New Decimal(New Integer() {-1004630016, 5820, 0, 0})
         Me.ARBnumRate.Name = "ARBnumRate"
         Me.ARBnumRate.Size = New System.Drawing.Size(97, 20)
         Me.ARBnumRate.TabIndex = 24

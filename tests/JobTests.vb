@@ -208,11 +208,11 @@ Public Class JobTests
         Connect()
         Main.TabControl2.SelectedIndex = 4
         Assert.Equal("USER", Query("sour1:func?"))
-        Main.ARBnumFREQ.Value = 1000
-        Assert.Equal(2000D, Main.ARBnumRate.Value)
+        Main.ARBnumFREQ.Value = 300000
+        Assert.Equal(600000D, Main.ARBnumRate.Value)
         Main.ARBnumRate.Value = 500
         Assert.Equal(250D, Main.ARBnumFREQ.Value)
-        Assert.Equal({"1000", "500"}, {Query("sour1:freq?"), Query("sour1:arb:rate?")})
+        Assert.Equal({"300000", "500"}, {Query("sour1:freq?"), Query("sour1:arb:rate?")})
         Main.ARBnumFREQ.Value = 0
         Assert.Equal(0.0000005, CDbl(Main.ARBnumFREQ.Value), 12)
         Main.ARBnumStarr.Value = 3
