@@ -1,11 +1,9 @@
-Imports System.IO.Ports
-
 ''' <summary>
 ''' The serial link to the generator. Commands go out ending in CR LF; a reply counts as complete
 ''' at its first CR.
 ''' </summary>
 Public Class AFGPort
-    Inherits SerialPort
+    Inherits IO.Ports.SerialPort
 
     Public Sub SendCMD(ByVal cmd As String)
         Write(cmd & vbCrLf)

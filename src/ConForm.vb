@@ -1,5 +1,3 @@
-Imports System.IO.Ports
-
 ''' <summary>
 ''' The connect dialog, shown by its owner MDIParentForm. It opens AFG on the chosen port, checks
 ''' the link with *IDN?, then has the main form's readers fill the window from the instrument.
@@ -9,7 +7,7 @@ Public Class ConForm
 
     Private Sub ConForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cobPort.Items.Clear()
-        cobPort.Items.AddRange(SerialPort.GetPortNames())
+        cobPort.Items.AddRange(IO.Ports.SerialPort.GetPortNames())
         If cobPort.Text = "" And cobPort.Items.Count > 0 Then cobPort.SelectedIndex = 0
         Label1.Text = "Pick or type the port, then Connect."
     End Sub

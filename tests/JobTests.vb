@@ -243,7 +243,7 @@ Public Class JobTests
     <Fact>
     Public Sub Job15_SendCommandsWriteQueryReadAndClear()
         Connect()
-        Dim lines As New Collections.Generic.List(Of String)
+        Dim lines As New List(Of String)
         Dim cleared As Integer = -1
         Assert.True(Modal(Of SendForm)(AddressOf Main.SendCommandsToolStripMenuItem.PerformClick,
                                        Sub(s)
@@ -271,14 +271,14 @@ Public Class JobTests
     <Fact>
     Public Sub Job16_PreviewDrawsEachWaveform()
         Connect()
-        Dim traces As New Collections.Generic.List(Of String)
+        Dim traces As New List(Of String)
         For w As Integer = 0 To 4
             Main.CH1cobWaveform.SelectedIndex = w
             Dim bmp As Bitmap = Preview(1)
             traces.Add(String.Join(",", Array.ConvertAll({300, 700, 1300, 2100, 2900, 3600}, Function(i) TopOf(bmp, Column(i), Color.Yellow))))
         Next
         Assert.DoesNotContain(traces, Function(t) t.Contains("-1"))
-        Assert.Equal(5, New Collections.Generic.HashSet(Of String)(traces).Count)
+        Assert.Equal(5, New HashSet(Of String)(traces).Count)
     End Sub
 
     <Fact>
