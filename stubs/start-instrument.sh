@@ -25,4 +25,9 @@ for _ in $(seq 50); do
     sleep 0.1
 done
 [ -e "$port" ] || { echo "the stand-in did not start" >&2; exit 1; }
+# Ready once it answers.
+exec 3<>"$port"
+printf '*IDN?\r\n' >&3
+IFS= read -r -t 20 answer <&3 || { echo "the stand-in did not answer" >&2; exit 1; }
+exec 3>&-
 echo "$port"
