@@ -4,8 +4,8 @@
 ''' </summary>
 Public Class mdiMain
 
-    Private Function Points() As Collections.Generic.List(Of Integer)
-        Dim pts As New Collections.Generic.List(Of Integer)
+    Private Function Points() As List(Of Integer)
+        Dim pts As New List(Of Integer)
         For Each line As String In TextPoints.Lines
             If IsNumeric(line) Then pts.Add(CInt(line))
         Next
@@ -20,7 +20,7 @@ Public Class mdiMain
     ''' Draws the points as steps, one a unit wide, between the lowest and the highest point.
     ''' </summary>
     Private Sub PicWave_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PicWave.Paint
-        Dim pts As Collections.Generic.List(Of Integer) = Points()
+        Dim pts As List(Of Integer) = Points()
         Dim MP As New MyCanvas(PicWave.Width, PicWave.Height, PicWave.BackColor)
         If pts.Count > 0 Then
             Dim Hi As Integer = pts(0), Lo As Integer = pts(0)
@@ -43,7 +43,7 @@ Public Class mdiMain
     End Sub
 
     Private Sub buttSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttSend.Click
-        Dim pts As Collections.Generic.List(Of Integer) = Points()
+        Dim pts As List(Of Integer) = Points()
         If pts.Count = 0 Then
             Label1.Text = "No points to send: enter one integer a line."
             Exit Sub

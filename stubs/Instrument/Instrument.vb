@@ -104,7 +104,7 @@ Module Instrument
         If query Then Return Settings(key)
         If param = "" Then Return Refuse(text, "missing parameter")
 
-        If key.EndsWith(":FUNCTION") And key.StartsWith("SOURCE") And key.Split(":"c).Length = 2 Then
+        If key Like "SOURCE#:FUNCTION" Then
             Dim wave As String = Match(param, Waves)
             If wave Is Nothing Then Return Refuse(text, "unknown waveform")
             param = ShortForm(wave)
@@ -172,8 +172,8 @@ Module Instrument
             If Not Integer.TryParse(parts(i).Trim, values(i - 1)) Then Return Refuse(text, "not an integer: " & parts(i))
         Next
         Dim start As Integer = values(0)
-        Dim count As Integer = If(query, values(1), values.Length - 1)
         If query And parts.Length <> 3 Then Return Refuse(text, "expected VOLATILE,start,length")
+        Dim count As Integer = If(query, values(1), values.Length - 1)
         If start < 0 Or count < 1 Or start + count > Memory.Length Then Return Refuse(text, "outside the memory")
         If query Then Return String.Join(",", Array.ConvertAll(Memory, Function(v) CStr(v)), start, count)
         Array.Copy(values, 1, Memory, start, count)
