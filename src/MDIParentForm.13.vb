@@ -613,8 +613,8 @@ Partial Public Class MDIParentForm
             BurstnumCycle.Enabled = True
             If IsSendOK = True Then
                 IsSendOK = False
-                ' Unchecking sends ncyc with no count argument.
-                AFG.SendCMD(Channel + "burst:ncyc")
+                ' Unchecking sends the count the cycle box shows.
+                AFG.SendCMD(Channel + "burst:ncyc " & BurstnumCycle.Value)
                 IsSendOK = True
             End If
 
@@ -653,8 +653,8 @@ Partial Public Class MDIParentForm
     End Sub
 
     ''' <summary>
-    ''' Unlike the sweep unit boxes, this leaves the period box limits unchanged. The rescaled value
-    ''' must already fit the box's range or the assignment throws.
+    ''' Unlike the sweep unit boxes, this leaves the period box limits unchanged; the box's range
+    ''' holds a period of 500 s in us.
     ''' </summary>
     Private Sub BurstcobPeriod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BurstcobPeriod.SelectedIndexChanged
         Dim P1, P2 As Integer

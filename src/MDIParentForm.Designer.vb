@@ -1058,8 +1058,8 @@ Partial Class MDIParentForm
         Me.BurstnumDelay.Increment = New Decimal(New Integer() {0, 0, 0, 0})
         Me.BurstnumDelay.InterceptArrowKeys = False
         Me.BurstnumDelay.Location = New System.Drawing.Point(76, 165)
-        Me.BurstnumDelay.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
-        Me.BurstnumDelay.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
+        Me.BurstnumDelay.Maximum = New Decimal(New Integer() {1783793664, 116, 0, 0})
+        Me.BurstnumDelay.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
         Me.BurstnumDelay.Name = "BurstnumDelay"
         Me.BurstnumDelay.Size = New System.Drawing.Size(97, 20)
         Me.BurstnumDelay.TabIndex = 19
@@ -1070,8 +1070,8 @@ Partial Class MDIParentForm
         Me.BurstnumPeriod.Increment = New Decimal(New Integer() {0, 0, 0, 0})
         Me.BurstnumPeriod.InterceptArrowKeys = False
         Me.BurstnumPeriod.Location = New System.Drawing.Point(76, 137)
-        Me.BurstnumPeriod.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
-        Me.BurstnumPeriod.Minimum = New Decimal(New Integer() {360, 0, 0, -2147483648})
+        Me.BurstnumPeriod.Maximum = New Decimal(New Integer() {500000000, 0, 0, 0})
+        Me.BurstnumPeriod.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
         Me.BurstnumPeriod.Name = "BurstnumPeriod"
         Me.BurstnumPeriod.Size = New System.Drawing.Size(97, 20)
         Me.BurstnumPeriod.TabIndex = 18
