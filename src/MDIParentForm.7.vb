@@ -250,6 +250,7 @@ Partial Public Class MDIParentForm
             ConForm.Label1.Text = "Read Source1:DCO"
             AFG.SendQuery("source1:dco?", DcOffset)
             ChannelOne.Offset = Val(DcOffset)
+            Ch1DCNum.Value = ChannelOne.Offset
             AFG.Delay(200)
 
             ConForm.Label1.Text = "Read OUTP1"
@@ -274,6 +275,9 @@ Partial Public Class MDIParentForm
 
             AFG.Delay(300)
             IsSendOK = True
+            ' The unit handlers show the values read in the units picked above; they send nothing.
+            Ch1cobFreq_SelectedIndexChanged(Nothing, Nothing)
+            Ch1cobAmpl_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
         End Try

@@ -75,7 +75,7 @@ Partial Public Class MDIParentForm
             ChannelTwo.Freq = Val(Freq)
             ' Setting Value raises if the frequency is outside Ch2FreqNum's range, and the Catch
             ' skips all remaining reads.
-            Ch2FreqNum.Value = ChannelTwo.Freq
+            Ch2FreqNum.Value = ChannelTwo.Freq / FreqUnit2
 
             ' The range index follows magnitude. Below 0.001 gives 0, below 1 gives 1, strictly
             ' between 1000 and 1000000 gives 3, above 1000000 gives 4, and everything else gives
@@ -135,6 +135,7 @@ Partial Public Class MDIParentForm
             ConForm.Label1.Text = "Read Source2:DCO"
             AFG.SendQuery("source2:dco?", DcOffset)
             ChannelTwo.Offset = Val(DcOffset)
+            Ch2DCNum.Value = ChannelTwo.Offset
             'Delay
             AFG.Delay(200)
 
@@ -165,6 +166,9 @@ Partial Public Class MDIParentForm
             AFG.Delay(300)
 
             IsSendOK = True
+            ' The unit handlers show the values read in the units picked above; they send nothing.
+            Ch2cobFreq_SelectedIndexChanged(Nothing, Nothing)
+            Ch2cobAmpl_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
         End Try
