@@ -113,6 +113,12 @@ Module Instrument
         ElseIf String.Equals(param, "OFF", StringComparison.OrdinalIgnoreCase) Then
             param = "0"
         End If
+        ' A channel runs one mode at a time: switching one on switches the other six off.
+        If param = "1" And key Like "SOURCE#:*:STATE" Then
+            For Each mode As String In {"AM", "FM", "FSKEY", "PM", "SUM", "SWEEP", "BURST"}
+                Settings(key.Substring(0, 8) & mode & ":STATE") = "0"
+            Next
+        End If
         Settings(key) = param
         Return Nothing
     End Function
