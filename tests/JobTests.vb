@@ -23,17 +23,19 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job02_ConnectReadsBothChannelsFromTheInstrument()
-        Prepare("sour2:func squ", "sour2:freq 2500", "sour2:fm:stat on", "sour1:sweep:stat on", "outp2 on")
+        Prepare("sour2:func squ", "sour2:freq 2500", "sour2:amp 2", "sour2:dco 0.5", "sour2:am:stat on", "sour2:fm:stat on", "sour1:sweep:stat on", "outp2 on")
         Assert.StartsWith("Connected", Connect())
         Assert.True(IsConnect)
         Assert.True(Main.TabControl1.Enabled And Main.TabControl2.Enabled And Main.SendCommandsToolStripMenuItem.Enabled)
         Assert.Equal(0, Main.TabControl1.SelectedIndex)
         Assert.Equal("Square", Main.CH2cobWaveform.Text)
-        Assert.Equal(2500D, Main.Ch2FreqNum.Value)
+        Assert.Equal({2.5D, 2D, 0.5D}, {Main.Ch2FreqNum.Value, Main.Ch2AmplNum.Value, Main.Ch2DCNum.Value})
         Assert.True(ChannelTwo.Output)
         Assert.Equal(2, Main.TabControl2.SelectedIndex)
         Assert.True(Sweep1.State)
         Assert.Equal({"FM", "0"}, {Mod2.State, Query("sour1:fm:stat?")})
+        Main.Ch2FreqNum.Value = 3
+        Assert.Equal("3000", Query("sour2:freq?"))
     End Sub
 
     <Fact>
@@ -188,8 +190,12 @@ Public Class JobTests
         Main.BurstrbTrigOUT.Checked = False
         Assert.Equal({"EXT", "NEG", "NEG", "90", "5", "0"},
                      Array.ConvertAll({"sour1:burst:trig:sour?", "sour1:burst:trig:slop?", "sour1:burst:outp:trig:slop?", "sour1:burst:phase?", "sour1:burst:ncyc?", "outp1:trig?"}, AddressOf Query))
+        Main.BurstcobPeriod.SelectedIndex = 0
+        Assert.Equal(10000D, Main.BurstnumPeriod.Value)
         Main.CheckBox1.Checked = True
         Assert.Equal("INF", Query("sour1:burst:ncyc?"))
+        Main.CheckBox1.Checked = False
+        Assert.Equal("5", Query("sour1:burst:ncyc?"))
 
         Main.TabControl1.SelectedIndex = 1
         Main.TabControl2.SelectedIndex = 3
@@ -198,6 +204,8 @@ Public Class JobTests
         Main.BurstcobSource.SelectedIndex = 0
         Main.BurstnumDelay.Value = 0.002D
         Assert.Equal({"IMM", "0.002"}, {Query("sour2:burst:trig:sour?"), Query("sour2:burst:trig:del?")})
+        Main.BurstcobDelay.SelectedIndex = 0
+        Assert.Equal(2000000.0, CDbl(Main.BurstnumDelay.Value), 0)
         Assert.Equal(0.05D, Main.BurstnumPeriod.Value)
         Assert.Equal({"INT", "MAN"}, {Burst2.Source, Burst1.Source})
         Assert.Equal(0.05, Burst2.Period)

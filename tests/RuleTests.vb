@@ -42,9 +42,10 @@ Public Class RuleTests
 
     <Fact>
     Public Sub ReadSourcePicksTheUnitByMagnitude()
-        Prepare("sour1:freq 5000", "sour2:freq 0.5", "sour1:volt:unit VRMS", "sour1:amp 2", "sour2:amp 0.5")
+        Prepare("sour1:freq 5000", "sour2:freq 0.5", "sour1:volt:unit VRMS", "sour1:amp 2", "sour1:dco -1", "sour2:amp 0.5")
         Connect()
         Assert.Equal({3, 1, 1, 3}, {Main.Ch1cobFreq.SelectedIndex, Main.Ch2cobFreq.SelectedIndex, Main.Ch1cobAmpl.SelectedIndex, Main.Ch2cobAmpl.SelectedIndex})
+        Assert.Equal({5D, 707D, -1D, 500D, 500D}, {Main.Ch1FreqNum.Value, Main.Ch1AmplNum.Value, Main.Ch1DCNum.Value, Main.Ch2FreqNum.Value, Main.Ch2AmplNum.Value})
         Assert.Equal(0.5, ChannelTwo.Freq)
     End Sub
 
