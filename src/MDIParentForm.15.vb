@@ -28,7 +28,7 @@ Partial Public Class MDIParentForm
                             IsSendOK = True
                             Exit Sub
                         End If
-                        If TabControl2.SelectedIndex = 2 And TabControl2.SelectedIndex = 3 Then
+                        If TabControl2.SelectedIndex = 2 Or TabControl2.SelectedIndex = 3 Then
                             TabControl2.SelectedIndex = Select1
                             IsSendOK = True
                             Exit Sub
@@ -41,7 +41,7 @@ Partial Public Class MDIParentForm
                             IsSendOK = True
                             Exit Sub
                         End If
-                        If TabControl2.SelectedIndex = 2 And TabControl2.SelectedIndex = 3 Then
+                        If TabControl2.SelectedIndex = 2 Or TabControl2.SelectedIndex = 3 Then
                             TabControl2.SelectedIndex = Select1
                             IsSendOK = True
                             Exit Sub
@@ -55,7 +55,7 @@ Partial Public Class MDIParentForm
                             IsSendOK = True
                             Exit Sub
                         End If
-                        If TabControl2.SelectedIndex = 2 And TabControl2.SelectedIndex = 3 Then
+                        If TabControl2.SelectedIndex = 2 Or TabControl2.SelectedIndex = 3 Then
                             TabControl2.SelectedIndex = Select2
                             IsSendOK = True
                             Exit Sub
@@ -66,7 +66,7 @@ Partial Public Class MDIParentForm
                             IsSendOK = True
                             Exit Sub
                         End If
-                        If TabControl2.SelectedIndex = 2 And TabControl2.SelectedIndex = 3 Then
+                        If TabControl2.SelectedIndex = 2 Or TabControl2.SelectedIndex = 3 Then
                             TabControl2.SelectedIndex = Select2
                             IsSendOK = True
                             Exit Sub

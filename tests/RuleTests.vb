@@ -37,7 +37,12 @@ Public Class RuleTests
         Assert.Equal("NOIS", Query("sour1:func?"))
         Main.TabControl2.SelectedIndex = 2
         Main.CH1cobWaveform.SelectedIndex = 3
-        Assert.Equal({"Noise", "NOIS"}, {Main.CH1cobWaveform.Text, Query("sour1:func?")})
+        Main.TabControl2.SelectedIndex = 3
+        Assert.Equal({"1", "PULS", "0", "0"}, {CStr(Main.TabControl2.SelectedIndex), Query("sour1:func?"), Query("sour1:sweep:stat?"), Query("sour1:burst:stat?")})
+        Main.CH1cobWaveform.SelectedIndex = 0
+        Main.TabControl2.SelectedIndex = 2
+        Main.CH1cobWaveform.SelectedIndex = 3
+        Assert.Equal({"Sin", "SIN"}, {Main.CH1cobWaveform.Text, Query("sour1:func?")})
     End Sub
 
     <Fact>
