@@ -23,32 +23,36 @@ Partial Public Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             Dim ans As String
-            ' Sends the typed stop frequency, then reads back the value the instrument actually
-            ' holds. The box and the stored setting then show the accepted value, not the typed
-            ' one.
-            AFG.SendCMD(Channel + "freq:stop " & Convert.ToSingle(SweepnumStop.Value) * sweStopUnit)
+            Try
+                ' Sends the typed stop frequency, then reads back the value the instrument actually
+                ' holds. The box and the stored setting then show the accepted value, not the typed
+                ' one.
+                AFG.SendCMD(Channel + "freq:stop " & Convert.ToDouble(SweepnumStop.Value) * sweStopUnit)
 
-            If Me.TabControl1.SelectedIndex = 0 Then
-                ' Waits 100 ms so the instrument has applied the stop frequency before it is
-                ' queried.
-                AFG.Delay(100)
-                ans = ""
-                ' The query names the source by tab (tab 0 is sour1), not by the Channel prefix
-                ' used for the command.
-                AFG.SendQuery("sour1:freq:stop?", ans)
-                ' Val gives 0 for an empty or non-numeric reply. The reply, in MHz, is divided by
-                ' the unit to get the display number: 1.5 with kHz (0.001) shows 1500.
-                SweepnumStop.Value = Val(ans) / sweStopUnit
-                ' The stored value keeps the raw reply in MHz, so a later unit change can rescale
-                ' it.
-                Sweep1.StopValue = Val(ans)
-            Else
-                AFG.Delay(100)
-                ans = ""
-                AFG.SendQuery("sour2:freq:stop?", ans)
-                SweepnumStop.Value = Val(ans) / sweStopUnit
-                Sweep2.StopValue = Val(ans)
-            End If
+                If Me.TabControl1.SelectedIndex = 0 Then
+                    ' Waits 100 ms so the instrument has applied the stop frequency before it is
+                    ' queried.
+                    AFG.Delay(100)
+                    ans = ""
+                    ' The query names the source by tab (tab 0 is sour1), not by the Channel prefix
+                    ' used for the command.
+                    AFG.SendQuery("sour1:freq:stop?", ans)
+                    ' Val gives 0 for an empty or non-numeric reply. The reply, in MHz, is divided
+                    ' by the unit to get the display number: 1.5 with kHz (0.001) shows 1500.
+                    SweepnumStop.Value = Val(ans) / sweStopUnit
+                    ' The stored value keeps the raw reply in MHz, so a later unit change can
+                    ' rescale it.
+                    Sweep1.StopValue = Val(ans)
+                Else
+                    AFG.Delay(100)
+                    ans = ""
+                    AFG.SendQuery("sour2:freq:stop?", ans)
+                    SweepnumStop.Value = Val(ans) / sweStopUnit
+                    Sweep2.StopValue = Val(ans)
+                End If
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub

@@ -7,8 +7,7 @@ Partial Public Class MDIParentForm
     ''' </summary>
     Function ReadMod2() As Boolean
         Try
-            ' Stays False if a query throws, and becomes True once a mode is found or all five are
-            ' off.
+            ' Becomes True again once a mode is found, all five are off or a query throws.
             IsSendOK = False
             Dim AMState, FMState, FSKState, PMState, SUMState As String
             AFG.SendQuery("sour2:am:stat?", AMState)
@@ -74,6 +73,7 @@ Partial Public Class MDIParentForm
             Return False
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            IsSendOK = True
             Return False
         End Try
     End Function
@@ -146,14 +146,14 @@ Partial Public Class MDIParentForm
             Return False
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            IsSendOK = True
             Return False
         End Try
     End Function
 
     Sub ReadSource1()
         Try
-            ' IsSendOK becomes True only when every step completes. An exception or the ARB early
-            ' return leaves it False.
+            ' IsSendOK is False while the read runs and True again on every exit.
             IsSendOK = False
             Dim ch1Duty_Symm As String = ""
             Dim ch1Ramp_Symm As String = ""
@@ -193,7 +193,8 @@ Partial Public Class MDIParentForm
                     CH1cobWaveform.SelectedIndex = 5
                     AbleARB()
                     ' For ARB the read stops here, so ChannelOne.Waveform, frequency, amplitude,
-                    ' offset, output and load are not read, and IsSendOK stays False.
+                    ' offset, output and load are not read.
+                    IsSendOK = True
                     Return
             End Select
             ChannelOne.Waveform = CH1cobWaveform.Text
@@ -280,6 +281,7 @@ Partial Public Class MDIParentForm
             Ch1cobAmpl_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            IsSendOK = True
         End Try
     End Sub
 

@@ -8,8 +8,7 @@ Partial Public Class MDIParentForm
         'Waveform
         Try
             ' IsSendOK doubles as a busy flag, and ModcobType_SelectedIndexChanged does nothing
-            ' while it is False. It returns to True only after every read below succeeds, so after
-            ' an exception here the modulation selector keeps ignoring changes.
+            ' while it is False. It returns to True on every exit, an exception included.
             IsSendOK = False
 
             'Read Waveform
@@ -56,6 +55,7 @@ Partial Public Class MDIParentForm
                     AbleARB()
                     ' ARB leaves here. Frequency, amplitude, offset, output and load are not read,
                     ' and ChannelTwo keeps its earlier values, Waveform included.
+                    IsSendOK = True
                     Exit Sub
             End Select
 
@@ -171,6 +171,7 @@ Partial Public Class MDIParentForm
             Ch2cobAmpl_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            IsSendOK = True
         End Try
     End Sub
 
@@ -709,6 +710,8 @@ Partial Public Class MDIParentForm
 
         Catch ex As Exception
             MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            Me.Cursor = Cursors.Default
+            IsSendOK = True
         End Try
     End Sub
 

@@ -92,6 +92,17 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub ModulationTypeKeepsWorkingAfterASendFails()
+        Connect()
+        Main.TabControl2.SelectedIndex = 1
+        Connect(Port & "missing")
+        For Each type As Integer In {1, 2}
+            Assert.True(Modal(Of Form)(Sub() Main.ModcobType.SelectedIndex = type, Sub(box) box.Close()))
+        Next
+        Assert.Equal(Cursors.Default, Main.Cursor)
+    End Sub
+
+    <Fact>
     Public Sub ArbitraryEditorRefusesAnEmptyList()
         Connect()
         Dim status As String = ""
