@@ -186,12 +186,12 @@ Partial Public Class MDIParentForm
                     ch2Duty = ChannelTwo.SquDuty
                     AbleSquare2()
                 Case 3
-                    ch2DutySymmNum.Value = ChannelTwo.PulseWidth
                     AblePulse2()
+                    ch2DutySymmNum.Value = ChannelTwo.PulseWidth / WidthUnit2
                 Case 2
+                    AbleRamp2()
                     ch2DutySymmNum.Value = ChannelTwo.RampSYMM
                     ch2Symm = ChannelTwo.RampSYMM
-                    AbleRamp2()
                 Case 4
                     AbleNoise2()
                 Case 5
@@ -448,7 +448,8 @@ Partial Public Class MDIParentForm
     End Sub
     Private Sub MDIParentForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The flag stays False for the whole load, so the default selections below send nothing.
-        ' The unit handlers also skip their rescaling, because that work sits inside the guard.
+        ' The unit handlers also skip their rescaling, because that work sits inside the guard, so
+        ' the width unit picked (uSEC) gets its multiplier here.
         IsSendOK = False
 
         'Set area with no thumb'''
@@ -501,6 +502,7 @@ Partial Public Class MDIParentForm
         Ch1cobLoad.SelectedIndex = 0
         ch1DutySymmNum.Value = 50
         CH1cobWidth.SelectedIndex = 1
+        WidthUnit1 = 0.000001
         CH2cobWaveform.SelectedIndex = 0
         Ch2cobFreq.SelectedIndex = 2
         Ch2FreqNum.Value = 1000
@@ -511,6 +513,7 @@ Partial Public Class MDIParentForm
         Ch2cobLoad.SelectedIndex = 0
         ch2DutySymmNum.Value = 50
         CH2cobWidth.SelectedIndex = 1
+        WidthUnit2 = 0.000001
         IsSendOK = True
     End Sub
 

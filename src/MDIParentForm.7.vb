@@ -180,9 +180,9 @@ Partial Public Class MDIParentForm
                     CH1cobWaveform.SelectedIndex = 2
                     ConForm.Label1.Text = "Read Source1:RAMP:SYMM"
                     AFG.SendQuery("sour1:ramp:symm?", ch1Ramp_Symm)
+                    AbleRamp1()
                     ch1DutySymmNum.Value = Val(ch1Ramp_Symm)
                     ch1Symm = (Val(ch1Ramp_Symm))
-                    AbleRamp1()
                 Case "PULS"
                     CH1cobWaveform.SelectedIndex = 3
                     AblePulse1()

@@ -38,12 +38,11 @@ Partial Public Class MDIParentForm
                     CH2cobWaveform.SelectedIndex = 2
                     ConForm.Label1.Text = "Read Source2:RAMP:SYMM"
                     AFG.SendQuery("sour2:ramp:symm?", strSymm)
-                    ' The order is the same as the duty read. The value is checked against the old
-                    ' range, then AbleRamp2 clamps it into 0..100, and ch2Symm keeps the raw
-                    ' number.
+                    ' AbleRamp2 sets 0..100 first, so a symmetry the previous waveform's range
+                    ' leaves out (0 or 100 after square) still fits.
+                    AbleRamp2()
                     ch2DutySymmNum.Value = Val(strSymm)
                     ch2Symm = Val(strSymm)
-                    AbleRamp2()
                 Case "PULS"
                     CH2cobWaveform.SelectedIndex = 3
                     AblePulse2()

@@ -258,13 +258,13 @@ Partial Class MDIParentForm
                 ' Pulse shows PulseWidth in the shared duty/symmetry control but does not update
                 ' ch1Duty or ch1Symm.
                 Case 3
-                    ch1DutySymmNum.Value = ChannelOne.PulseWidth
                     AblePulse1()
+                    ch1DutySymmNum.Value = ChannelOne.PulseWidth / WidthUnit1
                 Case 2
 
+                    AbleRamp1()
                     ch1DutySymmNum.Value = ChannelOne.RampSYMM
                     ch1Symm = ChannelOne.RampSYMM
-                    AbleRamp1()
 
                 Case 4
 

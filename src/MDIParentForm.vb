@@ -125,11 +125,11 @@ Partial Public Class MDIParentForm
     Private AmplUnit As String
     ''' <summary>
     ''' Every multiplier starts at 1, so a value scaled before any unit is chosen passes through
-    ''' unchanged. Single keeps only about 7 significant digits: whole numbers above 16777216 are
-    ''' not all exact, and 123456789 stored as Single reads back as 123456792.
+    ''' unchanged. The width ones are Double: Single keeps about 7 significant digits,
+    ''' whole numbers above 16777216 are not all exact, and 123456789 as Single is 123456792.
     ''' </summary>
-    Private WidthUnit1 As Single = 1
-    Private WidthUnit2 As Single = 1
+    Private WidthUnit1 As Double = 1
+    Private WidthUnit2 As Double = 1
     Private FreqUnit As Single = 1
     Private DevUnit As Single = 1
     Private ModFreqUnit As Single = 1

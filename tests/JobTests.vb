@@ -36,6 +36,10 @@ Public Class JobTests
         Assert.Equal({"FM", "0"}, {Mod2.State, Query("sour1:fm:stat?")})
         Main.Ch2FreqNum.Value = 3
         Assert.Equal("3000", Query("sour2:freq?"))
+        AFG.SendCMD("sour2:func ramp")
+        AFG.SendCMD("sour2:ramp:symm 100")
+        Connect()
+        Assert.Equal({"Ramp", "100"}, {Main.CH2cobWaveform.Text, CStr(Main.ch2DutySymmNum.Value)})
     End Sub
 
     <Fact>
@@ -94,10 +98,25 @@ Public Class JobTests
         Main.CH1cobWaveform.SelectedIndex = 2
         Main.ch1DutySymmNum.Value = 30
         Main.CH1cobWaveform.SelectedIndex = 3
+        Main.ch1DutySymmNum.Value = 7
+        Assert.Equal("7E-06", Query("sour1:pulse:width?"))
         Main.CH1cobWidth.SelectedIndex = 2
         Main.ch1DutySymmNum.Value = 5
         Assert.Equal({25.0, 30, 0.005}, Array.ConvertAll({"sour1:squ:dcyc?", "sour1:ramp:symm?", "sour1:pulse:width?"}, Function(q) Val(Query(q))))
         Assert.Equal(5.0, CDbl(Main.ch1DutySymmNum.Value), 3)
+
+        Main.TabControl1.SelectedIndex = 1
+        Main.CH2cobWaveform.SelectedIndex = 2
+        Main.ch2DutySymmNum.Value = 100
+        Main.CH2cobWaveform.SelectedIndex = 3
+        Main.CH2cobWidth.SelectedIndex = 0
+        Main.ch2DutySymmNum.Value = 500
+        For Each wave As Integer In {1, 3, 1, 2}
+            Main.CH2cobWaveform.SelectedIndex = wave
+        Next
+        Assert.Equal(100D, Main.ch2DutySymmNum.Value)
+        Main.CH2cobWaveform.SelectedIndex = 3
+        Assert.Equal(500.0, CDbl(Main.ch2DutySymmNum.Value), 3)
     End Sub
 
     <Fact>
