@@ -211,7 +211,7 @@ Partial Public Class MDIParentForm
             IsSendOK = False
 
             ' Convert to the unit in AFG after change'
-            AFG.SendCMD("Source2:freq " & Convert.ToSingle(Ch2FreqNum.Value) * FreqUnit2)
+            AFG.SendCMD("Source2:freq " & Convert.ToDouble(Ch2FreqNum.Value) * FreqUnit2)
             ' Wait 100 ms before querying. The read-back replaces the typed value, so the box and
             ' ChannelTwo.Freq hold what the instrument accepted.
             AFG.Delay(100)

@@ -114,7 +114,7 @@ Partial Public Class MDIParentForm
 
             Dim ans As String
             ' Same send, wait and read-back sequence as for the stop frequency, using freq:start.
-            AFG.SendCMD(Channel + "freq:start " & Convert.ToSingle(SweepnumStart.Value) * sweStartUnit)
+            AFG.SendCMD(Channel + "freq:start " & Convert.ToDouble(SweepnumStart.Value) * sweStartUnit)
             If Me.TabControl1.SelectedIndex = 0 Then
                 AFG.Delay(100)
                 ans = ""
@@ -412,12 +412,12 @@ Partial Public Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             ' Marker frequency is sent in MHz like start and stop but is not read back.
-            AFG.SendCMD(Channel + "mark:freq " & Convert.ToSingle(SweepnumMarker.Value) * sweMarkUnit)
+            AFG.SendCMD(Channel + "mark:freq " & Convert.ToDouble(SweepnumMarker.Value) * sweMarkUnit)
 
             If Me.TabControl1.SelectedIndex = 0 Then
-                Sweep1.Marker = Convert.ToSingle(SweepnumMarker.Value) * sweMarkUnit
+                Sweep1.Marker = Convert.ToDouble(SweepnumMarker.Value) * sweMarkUnit
             Else
-                Sweep2.Marker = Convert.ToSingle(SweepnumMarker.Value) * sweMarkUnit
+                Sweep2.Marker = Convert.ToDouble(SweepnumMarker.Value) * sweMarkUnit
             End If
             IsSendOK = True
         End If

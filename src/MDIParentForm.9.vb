@@ -313,9 +313,7 @@ Partial Class MDIParentForm
         Dim temp As String = ""
         If IsSendOK = True Then
             IsSendOK = False
-            ' CSng keeps about seven significant digits, so large values lose precision before the
-            ' multiply.
-            AFG.SendCMD("Source1:freq " & CStr(CSng(Ch1FreqNum.Value) * FreqUnit))
+            AFG.SendCMD("Source1:freq " & CStr(CDbl(Ch1FreqNum.Value) * FreqUnit))
             AFG.Delay(100)
             AFG.SendQuery("sour1:freq?", temp)
             ' The displayed value is the instrument's reply divided by FreqUnit. With FreqUnit

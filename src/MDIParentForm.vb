@@ -125,25 +125,25 @@ Partial Public Class MDIParentForm
     Private AmplUnit As String
     ''' <summary>
     ''' Every multiplier starts at 1, so a value scaled before any unit is chosen passes through
-    ''' unchanged. The width ones are Double: Single keeps about 7 significant digits,
+    ''' unchanged. The frequency and width ones are Double: Single keeps about 7 significant digits,
     ''' whole numbers above 16777216 are not all exact, and 123456789 as Single is 123456792.
     ''' </summary>
     Private WidthUnit1 As Double = 1
     Private WidthUnit2 As Double = 1
-    Private FreqUnit As Single = 1
-    Private DevUnit As Single = 1
-    Private ModFreqUnit As Single = 1
+    Private FreqUnit As Double = 1
+    Private DevUnit As Double = 1
+    Private ModFreqUnit As Double = 1
     Private AmplUnitcount As Single = 1
-    Private sweStartUnit As Single = 1
-    Private sweStopUnit As Single = 1
+    Private sweStartUnit As Double = 1
+    Private sweStopUnit As Double = 1
     Private sweTimeUnit As Single = 1
-    Private sweMarkUnit As Single = 1
+    Private sweMarkUnit As Double = 1
     Private burPerUnit As Single = 1
     Private burDelUnit As Single = 1
     Private arbRateUnit As Single = 1
-    Private arbFreqUnit As Single = 1
+    Private arbFreqUnit As Double = 1
     'source2'
-    Private FreqUnit2 As Single = 1
+    Private FreqUnit2 As Double = 1
     Private AmplUnitcount2 As Single = 1
     ''' <summary>
     ''' This starts as Nothing, the same as the three fields below.

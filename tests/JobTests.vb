@@ -75,6 +75,9 @@ Public Class JobTests
                                       Function(q) Val(Query(q))))
         Assert.Equal(2500.0, ChannelOne.Freq)
         Assert.Equal(-1.0, ChannelTwo.Offset)
+        Main.Ch1cobFreq.SelectedIndex = 4
+        Main.Ch1FreqNum.Value = 12.345678D
+        Assert.Equal("12345678", Query("sour1:freq?"))
     End Sub
 
     <Fact>
