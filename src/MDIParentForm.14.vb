@@ -77,17 +77,17 @@ Partial Public Class MDIParentForm
                         x = angle
                         If (x >= 0 And x <= 90) Then
                             Pts(i) = 2 * Vp / 90 * angle + Offset
-                            If Pts(i) > Vp Then Pts(i) = Vp
-                            If Pts(i) < -Vp Then Pts(i) = -Vp
+                            If Pts(i) > Vp + Offset Then Pts(i) = Vp + Offset
+                            If Pts(i) < -Vp + Offset Then Pts(i) = -Vp + Offset
 
                         ElseIf (x >= 90 And x <= 270) Then
                             Pts(i) = 4 * Vp - 2 * Vp / 90 * angle + Offset
-                            If Pts(i) > Vp Then Pts(i) = Vp
-                            If Pts(i) < -Vp Then Pts(i) = -Vp
+                            If Pts(i) > Vp + Offset Then Pts(i) = Vp + Offset
+                            If Pts(i) < -Vp + Offset Then Pts(i) = -Vp + Offset
                         ElseIf (x >= 270 And x <= 360) Then
                             Pts(i) = -8 * Vp + 2 * Vp / 90 * angle + Offset
-                            If Pts(i) > Vp Then Pts(i) = Vp
-                            If Pts(i) < -Vp Then Pts(i) = -Vp
+                            If Pts(i) > Vp + Offset Then Pts(i) = Vp + Offset
+                            If Pts(i) < -Vp + Offset Then Pts(i) = -Vp + Offset
                         End If
                     Next
                 Case "square"

@@ -9,7 +9,7 @@ Partial Public Class MDIParentForm
         ' 2 is HTCAPTION and &HA3 is WM_NCLBUTTONDBLCLK, so only a double-click on the title bar
         ' is swallowed. The maximise button, the system menu and every other message still reach
         ' MyBase.WndProc.
-        If m.WParam.ToInt32 = 2 Then ' Is the click on the title bar?
+        If m.WParam.ToInt64 = 2 Then ' Is the click on the title bar?
             If m.Msg = &HA3 Then
                 ' If a double-click, cancel it. The form remains in its current state.
                 Return

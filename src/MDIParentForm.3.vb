@@ -380,6 +380,7 @@ Partial Public Class MDIParentForm
             ' the start of the next, so the trace is a staircase of flat steps with vertical
             ' edges. 4000 samples give 8000 points, and the last one sits at x = 4000.
             ReDim mLines(mPoints.Length * 2 - 1)
+            Br.Dispose()
             Br = New SolidBrush(Color.White)
             ' Without a connection, only the background and the channel label reach the picture.
             If IsConnect = True Then
@@ -436,6 +437,9 @@ Partial Public Class MDIParentForm
             ' PreCursor stays Nothing if the first line in Try fails, and then the cursor is left
             ' as it is.
             If Not PreCursor Is Nothing Then Me.Cursor = PreCursor
+            myPen.Dispose()
+            If Not mFonT Is Nothing Then mFonT.Dispose()
+            If Not Br Is Nothing Then Br.Dispose()
         End Try
     End Sub
 End Class
