@@ -47,33 +47,37 @@ Partial Public Class MDIParentForm
     Private Sub ch1DutySymmNum_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ch1DutySymmNum.ValueChanged
         If IsSendOK Then
             IsSendOK = False
+            Try
 
-            ' Index 1 is square, 3 is pulse and any other index goes to ramp symmetry. The square
-            ' and ramp values are sent without being read back.
-            If CH1cobWaveform.SelectedIndex = 1 Then '''''SQUARE'''''
+                ' Index 1 is square, 3 is pulse and any other index goes to ramp symmetry. The
+                ' square and ramp values are sent without being read back.
+                If CH1cobWaveform.SelectedIndex = 1 Then '''''SQUARE'''''
 
-                AFG.SendCMD("source1:squ:dcyc " & ch1DutySymmNum.Value)
-                ch1Duty = Convert.ToDouble(ch1DutySymmNum.Value)
-                ChannelOne.SquDuty = Convert.ToDouble(ch1DutySymmNum.Value)
+                    AFG.SendCMD("source1:squ:dcyc " & ch1DutySymmNum.Value)
+                    ch1Duty = Convert.ToDouble(ch1DutySymmNum.Value)
+                    ChannelOne.SquDuty = Convert.ToDouble(ch1DutySymmNum.Value)
 
-            ElseIf CH1cobWaveform.SelectedIndex = 3 Then '''''''PLUSE'''''''
-                AFG.SendCMD("source1:pulse:width " & Convert.ToSingle(ch1DutySymmNum.Value) * WidthUnit1)
-                AFG.Delay(100)
-                Dim recivestr As String = ""
-                AFG.SendQuery("sour1:pulse:width?", recivestr)
-                ' The read-back in seconds is divided by WidthUnit1, so the box shows what the
-                ' instrument accepted.
-                ch1DutySymmNum.Value = Val(recivestr) / WidthUnit1
-                ChannelOne.PulseWidth = Val(recivestr)
+                ElseIf CH1cobWaveform.SelectedIndex = 3 Then '''''''PLUSE'''''''
+                    AFG.SendCMD("source1:pulse:width " & Convert.ToSingle(ch1DutySymmNum.Value) * WidthUnit1)
+                    AFG.Delay(100)
+                    Dim recivestr As String = ""
+                    AFG.SendQuery("sour1:pulse:width?", recivestr)
+                    ' The read-back in seconds is divided by WidthUnit1, so the box shows what the
+                    ' instrument accepted.
+                    ch1DutySymmNum.Value = Val(recivestr) / WidthUnit1
+                    ChannelOne.PulseWidth = Val(recivestr)
 
-            Else
-                AFG.SendCMD("source1:ramp:symm " & ch1DutySymmNum.Value)
-                ch1Symm = Convert.ToDouble(ch1DutySymmNum.Value)
-                ChannelOne.RampSYMM = Convert.ToDouble(ch1DutySymmNum.Value)
-            End If
+                Else
+                    AFG.SendCMD("source1:ramp:symm " & ch1DutySymmNum.Value)
+                    ch1Symm = Convert.ToDouble(ch1DutySymmNum.Value)
+                    ChannelOne.RampSYMM = Convert.ToDouble(ch1DutySymmNum.Value)
+                End If
 
-            DrawPic(Pic1.CreateGraphics(), 1)
+                DrawPic(Pic1.CreateGraphics(), 1)
 
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -209,15 +213,19 @@ Partial Public Class MDIParentForm
         Dim recivestr As String = ""
         If IsSendOK Then
             IsSendOK = False
+            Try
 
-            ' Convert to the unit in AFG after change'
-            AFG.SendCMD("Source2:freq " & Convert.ToDouble(Ch2FreqNum.Value) * FreqUnit2)
-            ' Wait 100 ms before querying. The read-back replaces the typed value, so the box and
-            ' ChannelTwo.Freq hold what the instrument accepted.
-            AFG.Delay(100)
-            AFG.SendQuery("sour2:freq?", recivestr)
-            Ch2FreqNum.Value = Val(recivestr) / FreqUnit2
-            ChannelTwo.Freq = Val(recivestr)
+                ' Convert to the unit in AFG after change'
+                AFG.SendCMD("Source2:freq " & Convert.ToDouble(Ch2FreqNum.Value) * FreqUnit2)
+                ' Wait 100 ms before querying. The read-back replaces the typed value, so the box
+                ' and ChannelTwo.Freq hold what the instrument accepted.
+                AFG.Delay(100)
+                AFG.SendQuery("sour2:freq?", recivestr)
+                Ch2FreqNum.Value = Val(recivestr) / FreqUnit2
+                ChannelTwo.Freq = Val(recivestr)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
 
@@ -273,11 +281,15 @@ Partial Public Class MDIParentForm
 
         If IsSendOK Then
             IsSendOK = False
-            AFG.SendCMD("Source2:amp " & Convert.ToSingle(Ch2AmplNum.Value) * AmplUnitcount2) ' Convert to the unit in AFG after change'
-            AFG.Delay(100)
-            AFG.SendQuery("sour2:amp?", recivestr)
-            Ch2AmplNum.Value = Val(recivestr) / AmplUnitcount2
-            ChannelTwo.Ampl = Val(recivestr)
+            Try
+                AFG.SendCMD("Source2:amp " & Convert.ToSingle(Ch2AmplNum.Value) * AmplUnitcount2) ' Convert to the unit in AFG after change'
+                AFG.Delay(100)
+                AFG.SendQuery("sour2:amp?", recivestr)
+                Ch2AmplNum.Value = Val(recivestr) / AmplUnitcount2
+                ChannelTwo.Ampl = Val(recivestr)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
 
@@ -333,15 +345,19 @@ Partial Public Class MDIParentForm
     Private Sub Ch2DCNum_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ch2DCNum.ValueChanged
         If IsSendOK Then
             IsSendOK = False
+            Try
 
-            ' Offset and phase are sent in their shown units without conversion and then replaced
-            ' by the read-back.
-            AFG.SendCMD("source2:dco " & Ch2DCNum.Value)
-            AFG.Delay(100)
-            Dim recivestr As String = ""
-            AFG.SendQuery("sour2:dco?", recivestr)
-            Ch2DCNum.Value = Val(recivestr)
-            ChannelTwo.Offset = Val(recivestr)
+                ' Offset and phase are sent in their shown units without conversion and then
+                ' replaced by the read-back.
+                AFG.SendCMD("source2:dco " & Ch2DCNum.Value)
+                AFG.Delay(100)
+                Dim recivestr As String = ""
+                AFG.SendQuery("sour2:dco?", recivestr)
+                Ch2DCNum.Value = Val(recivestr)
+                ChannelTwo.Offset = Val(recivestr)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -350,14 +366,18 @@ Partial Public Class MDIParentForm
     Private Sub Ch2PhaseNum_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ch2PhaseNum.ValueChanged
         If IsSendOK Then
             IsSendOK = False
+            Try
 
 
-            AFG.SendCMD("source2:phase " & Ch2PhaseNum.Value)
-            AFG.Delay(100)
-            Dim recivestr As String = ""
-            AFG.SendQuery("sour2:phase?", recivestr)
-            Ch2PhaseNum.Value = Val(recivestr)
-            ChannelTwo.Phase = Convert.ToSingle(Ch2PhaseNum.Value)
+                AFG.SendCMD("source2:phase " & Ch2PhaseNum.Value)
+                AFG.Delay(100)
+                Dim recivestr As String = ""
+                AFG.SendQuery("sour2:phase?", recivestr)
+                Ch2PhaseNum.Value = Val(recivestr)
+                ChannelTwo.Phase = Convert.ToSingle(Ch2PhaseNum.Value)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
 
@@ -397,29 +417,33 @@ Partial Public Class MDIParentForm
     Private Sub ch2DutySymmNum_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ch2DutySymmNum.ValueChanged
         If IsSendOK Then
             IsSendOK = False
+            Try
 
-            If CH2cobWaveform.SelectedIndex = 1 Then '''''SQUARE'''''
+                If CH2cobWaveform.SelectedIndex = 1 Then '''''SQUARE'''''
 
-                AFG.SendCMD("source2:squ:dcyc " & ch2DutySymmNum.Value)
-                ch2Duty = Convert.ToDouble(ch2DutySymmNum.Value)
-                ChannelTwo.SquDuty = Convert.ToDouble(ch2DutySymmNum.Value)
+                    AFG.SendCMD("source2:squ:dcyc " & ch2DutySymmNum.Value)
+                    ch2Duty = Convert.ToDouble(ch2DutySymmNum.Value)
+                    ChannelTwo.SquDuty = Convert.ToDouble(ch2DutySymmNum.Value)
 
-            ElseIf CH2cobWaveform.SelectedIndex = 3 Then '''''''PLUSE'''''''
+                ElseIf CH2cobWaveform.SelectedIndex = 3 Then '''''''PLUSE'''''''
 
-                AFG.SendCMD("source2:pulse:width " & Convert.ToSingle(ch2DutySymmNum.Value) * WidthUnit2)
-                AFG.Delay(100)
-                Dim recivestr As String = ""
-                AFG.SendQuery("sour2:pulse:width?", recivestr)
-                ch2DutySymmNum.Value = Val(recivestr) / WidthUnit2
-                ChannelTwo.PulseWidth = Val(recivestr)
-            Else
-                AFG.SendCMD("source2:ramp:symm " & ch2DutySymmNum.Value)
-                ch2Symm = Convert.ToDouble(ch2DutySymmNum.Value)
-                ChannelTwo.RampSYMM = Convert.ToDouble(ch2DutySymmNum.Value)
-            End If
+                    AFG.SendCMD("source2:pulse:width " & Convert.ToSingle(ch2DutySymmNum.Value) * WidthUnit2)
+                    AFG.Delay(100)
+                    Dim recivestr As String = ""
+                    AFG.SendQuery("sour2:pulse:width?", recivestr)
+                    ch2DutySymmNum.Value = Val(recivestr) / WidthUnit2
+                    ChannelTwo.PulseWidth = Val(recivestr)
+                Else
+                    AFG.SendCMD("source2:ramp:symm " & ch2DutySymmNum.Value)
+                    ch2Symm = Convert.ToDouble(ch2DutySymmNum.Value)
+                    ChannelTwo.RampSYMM = Convert.ToDouble(ch2DutySymmNum.Value)
+                End If
 
-            DrawPic(Pic2.CreateGraphics(), 2)
+                DrawPic(Pic2.CreateGraphics(), 2)
 
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
 

@@ -303,107 +303,111 @@ Partial Public Class MDIParentForm
             ' cleared, that nested call does nothing, so each edit sends exactly one command and
             ' one query.
             IsSendOK = False
-            ' If no modulation type is selected, nothing is sent and the flag is still restored.
-            Select Case ModcobType.SelectedIndex
-                Case 0 '调制类型 AM
-                    If TabControl1.SelectedIndex = 0 Then '通道1 
-                        Dim SendParam As String = ""
-                        ' The stored value is the display value times ModFreqUnit. For example,
-                        ' with ModFreqUnit = 0.001 a display of 3000 sends 3.
-                        AFG.SendCMD("sour1:am:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        ' The query must come after the command so that the reply reflects the
-                        ' setting just sent.
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour1:am:int:freq?", SendParam)
-                        ' Val reads only the leading number of the reply, so an empty or
-                        ' non-numeric reply becomes 0 and is shown and stored as 0. A reply such
-                        ' as "1.5E+03" parses to 1500.
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        ' The raw reply is stored, in the same units as the command, and never the
-                        ' scaled display value.
-                        Mod1.ModAM.AmFreq = Val(SendParam)
+            Try
+                ' If no modulation type is selected, nothing is sent and the flag is still restored.
+                Select Case ModcobType.SelectedIndex
+                    Case 0 '调制类型 AM
+                        If TabControl1.SelectedIndex = 0 Then '通道1 
+                            Dim SendParam As String = ""
+                            ' The stored value is the display value times ModFreqUnit. For example,
+                            ' with ModFreqUnit = 0.001 a display of 3000 sends 3.
+                            AFG.SendCMD("sour1:am:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            ' The query must come after the command so that the reply reflects the
+                            ' setting just sent.
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour1:am:int:freq?", SendParam)
+                            ' Val reads only the leading number of the reply, so an empty or
+                            ' non-numeric reply becomes 0 and is shown and stored as 0. A reply such
+                            ' as "1.5E+03" parses to 1500.
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            ' The raw reply is stored, in the same units as the command, and never
+                            ' the scaled display value.
+                            Mod1.ModAM.AmFreq = Val(SendParam)
 
-                    Else '通道2
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour2:am:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour2:am:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod2.ModAM.AmFreq = Val(SendParam)
-                    End If
+                        Else '通道2
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour2:am:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour2:am:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod2.ModAM.AmFreq = Val(SendParam)
+                        End If
 
-                Case 1 'FM
-                    If TabControl1.SelectedIndex = 0 Then '通道1 
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour1:fm:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour1:fm:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod1.ModFM.FmFreq = Val(SendParam)
-                    Else '通道2
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour2:fm:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour2:fm:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod2.ModFM.FmFreq = Val(SendParam)
-                    End If
+                    Case 1 'FM
+                        If TabControl1.SelectedIndex = 0 Then '通道1 
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour1:fm:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour1:fm:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod1.ModFM.FmFreq = Val(SendParam)
+                        Else '通道2
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour2:fm:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour2:fm:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod2.ModFM.FmFreq = Val(SendParam)
+                        End If
 
-                Case 2 'FSK
-                    If TabControl1.SelectedIndex = 0 Then '通道1 
-                        Dim SendParam As String = ""
-                        ' FSK uses the rate keyword, while every other type uses freq. The stored
-                        ' field is FSKRate.
-                        AFG.SendCMD("sour1:fsk:int:rate " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour1:fsk:int:rate?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod1.ModFSK.FSKRate = Val(SendParam)
-                    Else '通道2
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour2:fsk:int:rate " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour2:fsk:int:rate?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod2.ModFSK.FSKRate = Val(SendParam)
-                    End If
+                    Case 2 'FSK
+                        If TabControl1.SelectedIndex = 0 Then '通道1 
+                            Dim SendParam As String = ""
+                            ' FSK uses the rate keyword, while every other type uses freq. The
+                            ' stored field is FSKRate.
+                            AFG.SendCMD("sour1:fsk:int:rate " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour1:fsk:int:rate?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod1.ModFSK.FSKRate = Val(SendParam)
+                        Else '通道2
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour2:fsk:int:rate " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour2:fsk:int:rate?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod2.ModFSK.FSKRate = Val(SendParam)
+                        End If
 
-                Case 3 'PM
-                    If TabControl1.SelectedIndex = 0 Then '通道1 
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour1:pm:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour1:pm:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod1.ModPM.PmFreq = Val(SendParam)
-                    Else '通道2
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour2:pm:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour2:pm:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod2.ModPM.PmFreq = Val(SendParam)
-                    End If
+                    Case 3 'PM
+                        If TabControl1.SelectedIndex = 0 Then '通道1 
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour1:pm:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour1:pm:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod1.ModPM.PmFreq = Val(SendParam)
+                        Else '通道2
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour2:pm:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour2:pm:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod2.ModPM.PmFreq = Val(SendParam)
+                        End If
 
-                Case 4 'SUM
-                    If TabControl1.SelectedIndex = 0 Then '通道1 
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour1:sum:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour1:sum:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod1.ModSUM.SumFreq = Val(SendParam)
-                    Else '通道2
-                        Dim SendParam As String = ""
-                        AFG.SendCMD("sour2:sum:int:freq " & ModnumFreq.Value * ModFreqUnit)
-                        AFG.Delay(100)
-                        AFG.SendQuery("sour2:sum:int:freq?", SendParam)
-                        ModnumFreq.Value = Val(SendParam) / ModFreqUnit
-                        Mod2.ModSUM.SumFreq = Val(SendParam)
-                    End If
-            End Select
-            ' Restored only at the end of the handler. Until then, the rescale handlers and this
-            ' handler ignore events.
+                    Case 4 'SUM
+                        If TabControl1.SelectedIndex = 0 Then '通道1 
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour1:sum:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour1:sum:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod1.ModSUM.SumFreq = Val(SendParam)
+                        Else '通道2
+                            Dim SendParam As String = ""
+                            AFG.SendCMD("sour2:sum:int:freq " & ModnumFreq.Value * ModFreqUnit)
+                            AFG.Delay(100)
+                            AFG.SendQuery("sour2:sum:int:freq?", SendParam)
+                            ModnumFreq.Value = Val(SendParam) / ModFreqUnit
+                            Mod2.ModSUM.SumFreq = Val(SendParam)
+                        End If
+                End Select
+                ' Restored only at the end of the handler. Until then, the rescale handlers and this
+                ' handler ignore events.
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub

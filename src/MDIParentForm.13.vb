@@ -111,24 +111,29 @@ Partial Public Class MDIParentForm
     Private Sub SweepnumStart_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepnumStart.ValueChanged
         If IsSendOK = True Then
             IsSendOK = False
+            Try
 
-            Dim ans As String
-            ' Same send, wait and read-back sequence as for the stop frequency, using freq:start.
-            AFG.SendCMD(Channel + "freq:start " & Convert.ToDouble(SweepnumStart.Value) * sweStartUnit)
-            If Me.TabControl1.SelectedIndex = 0 Then
-                AFG.Delay(100)
-                ans = ""
-                AFG.SendQuery("sour1:freq:start?", ans)
-                SweepnumStart.Value = Val(ans) / sweStartUnit
-                Sweep1.StartValue = Val(ans)
-            Else
-                AFG.Delay(100)
-                ans = ""
-                AFG.SendQuery("sour2:freq:start?", ans)
-                SweepnumStart.Value = Val(ans) / sweStartUnit
-                Sweep2.StartValue = Val(ans)
-            End If
+                Dim ans As String
+                ' Same send, wait and read-back sequence as for the stop frequency, using
+                ' freq:start.
+                AFG.SendCMD(Channel + "freq:start " & Convert.ToDouble(SweepnumStart.Value) * sweStartUnit)
+                If Me.TabControl1.SelectedIndex = 0 Then
+                    AFG.Delay(100)
+                    ans = ""
+                    AFG.SendQuery("sour1:freq:start?", ans)
+                    SweepnumStart.Value = Val(ans) / sweStartUnit
+                    Sweep1.StartValue = Val(ans)
+                Else
+                    AFG.Delay(100)
+                    ans = ""
+                    AFG.SendQuery("sour2:freq:start?", ans)
+                    SweepnumStart.Value = Val(ans) / sweStartUnit
+                    Sweep2.StartValue = Val(ans)
+                End If
 
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub

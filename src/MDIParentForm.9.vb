@@ -67,26 +67,30 @@ Partial Class MDIParentForm
         Dim Temp As String = ""
         If IsSendOK = True Then
             IsSendOK = False
-            If SweeprbMarker.Checked = True Then
-                AFG.SendCMD(Channel & "mark on")
-                AFG.Delay(200)
-                SweepnumMarker.Enabled = True
-                SweepcobMarker.Enabled = True
-                AFG.SendQuery(Channel & "mark:freq?", Temp)
-                ' The queried marker frequency is shown as returned, with unit entry 2 selected.
-                SweepcobMarker.SelectedIndex = 2
-                ' Val returns 0 for a reply with no leading number.
-                SweepnumMarker.Value = Val(Temp)
-                If TabControl1.SelectedIndex = 0 Then
-                    Sweep1.Marker = Val(Temp)
+            Try
+                If SweeprbMarker.Checked = True Then
+                    AFG.SendCMD(Channel & "mark on")
+                    AFG.Delay(200)
+                    SweepnumMarker.Enabled = True
+                    SweepcobMarker.Enabled = True
+                    AFG.SendQuery(Channel & "mark:freq?", Temp)
+                    ' The queried marker frequency is shown as returned, with unit entry 2 selected.
+                    SweepcobMarker.SelectedIndex = 2
+                    ' Val returns 0 for a reply with no leading number.
+                    SweepnumMarker.Value = Val(Temp)
+                    If TabControl1.SelectedIndex = 0 Then
+                        Sweep1.Marker = Val(Temp)
+                    Else
+                        Sweep2.Marker = Val(Temp)
+                    End If
                 Else
-                    Sweep2.Marker = Val(Temp)
+                    AFG.SendCMD(Channel & "mark off")
+                    SweepnumMarker.Enabled = False
+                    SweepcobMarker.Enabled = False
                 End If
-            Else
-                AFG.SendCMD(Channel & "mark off")
-                SweepnumMarker.Enabled = False
-                SweepcobMarker.Enabled = False
-            End If
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -110,71 +114,75 @@ Partial Class MDIParentForm
         Dim ChBurst As BurstSettings = If(TabControl1.SelectedIndex = 0, Burst1, Burst2)
         If IsSendOK = True Then
             IsSendOK = False
-            Select Case BurstcobSource.SelectedIndex
-                Case 0
-                    AFG.SendCMD(Channel & "burst:trig:sour IMM")
-                    ' The IMM command is recorded as "INT".
-                    ChBurst.Source = "INT"
-                    CheckBox1.Checked = False
-                    BurstcobEXT.Visible = False
-                    BurstnumPeriod.Enabled = True
-                    BurstcobPeriod.Enabled = True
-                    BurstnumDelay.Enabled = True
-                    BurstcobDelay.Enabled = True
+            Try
+                Select Case BurstcobSource.SelectedIndex
+                    Case 0
+                        AFG.SendCMD(Channel & "burst:trig:sour IMM")
+                        ' The IMM command is recorded as "INT".
+                        ChBurst.Source = "INT"
+                        CheckBox1.Checked = False
+                        BurstcobEXT.Visible = False
+                        BurstnumPeriod.Enabled = True
+                        BurstcobPeriod.Enabled = True
+                        BurstnumDelay.Enabled = True
+                        BurstcobDelay.Enabled = True
 
-                    AFG.SendQuery(Channel & "burst:int:per?", StringTemp1)
+                        AFG.SendQuery(Channel & "burst:int:per?", StringTemp1)
 
-                    ' The period is shown as returned with unit entry 2, and the delay with entry
-                    ' 3.
-                    BurstcobPeriod.SelectedIndex = 2
-                    BurstnumPeriod.Value = Val(StringTemp1)
-                    ChBurst.Period = Val(StringTemp1)
+                        ' The period is shown as returned with unit entry 2, and the delay with
+                        ' entry 3.
+                        BurstcobPeriod.SelectedIndex = 2
+                        BurstnumPeriod.Value = Val(StringTemp1)
+                        ChBurst.Period = Val(StringTemp1)
 
-                    AFG.Delay(200)
+                        AFG.Delay(200)
 
-                    AFG.SendQuery(Channel & "burst:trig:del?", StringTemp)
-                    BurstcobDelay.SelectedIndex = 3
-                    BurstnumDelay.Value = Val(StringTemp)
-                    ChBurst.Delay = Val(StringTemp)
-                    AFG.Delay(200)
+                        AFG.SendQuery(Channel & "burst:trig:del?", StringTemp)
+                        BurstcobDelay.SelectedIndex = 3
+                        BurstnumDelay.Value = Val(StringTemp)
+                        ChBurst.Delay = Val(StringTemp)
+                        AFG.Delay(200)
 
-                Case 1
-                    AFG.SendCMD(Channel & "burst:trig:sour EXT")
-                    ChBurst.Source = "EXT"
-                    ' External trigger disables the period and delay controls. Manual trigger,
-                    ' below, keeps only the delay enabled.
-                    BurstnumPeriod.Enabled = False
-                    BurstcobPeriod.Enabled = False
-                    BurstnumDelay.Enabled = False
-                    BurstcobDelay.Enabled = False
-                    BurstcobEXT.Visible = True
-                    AFG.SendQuery(Channel & "burs:trig:slop?", StringTemp2)
+                    Case 1
+                        AFG.SendCMD(Channel & "burst:trig:sour EXT")
+                        ChBurst.Source = "EXT"
+                        ' External trigger disables the period and delay controls. Manual trigger,
+                        ' below, keeps only the delay enabled.
+                        BurstnumPeriod.Enabled = False
+                        BurstcobPeriod.Enabled = False
+                        BurstnumDelay.Enabled = False
+                        BurstcobDelay.Enabled = False
+                        BurstcobEXT.Visible = True
+                        AFG.SendQuery(Channel & "burs:trig:slop?", StringTemp2)
 
-                    AFG.Delay(200)
-                    StringTemp = StringTemp2.Trim
-                    ' If the reply is neither POS nor NEG, the previous selection stays, and
-                    ' SourceEXT takes that text.
-                    If StringTemp = "POS" Then
-                        BurstcobEXT.SelectedIndex = 0
-                    ElseIf StringTemp = "NEG" Then
-                        BurstcobEXT.SelectedIndex = 1
-                    End If
-                    ChBurst.SourceEXT = BurstcobEXT.Text
-                Case 2
-                    AFG.SendCMD(Channel & "burst:trig:sour MAN")
-                    ChBurst.Source = "MAN"
-                    BurstnumPeriod.Enabled = False
-                    BurstcobPeriod.Enabled = False
-                    BurstnumDelay.Enabled = True
-                    BurstcobDelay.Enabled = True
-                    BurstcobEXT.Visible = False
-                    AFG.SendQuery(Channel & "burs:trig:del?", StringTemp)
-                    BurstcobDelay.SelectedIndex = 3
-                    BurstnumDelay.Value = Val(StringTemp)
-                    ChBurst.Delay = Val(StringTemp)
-                    AFG.Delay(200)
-            End Select
-            If TabControl1.SelectedIndex = 0 Then Burst1 = ChBurst Else Burst2 = ChBurst
+                        AFG.Delay(200)
+                        StringTemp = StringTemp2.Trim
+                        ' If the reply is neither POS nor NEG, the previous selection stays, and
+                        ' SourceEXT takes that text.
+                        If StringTemp = "POS" Then
+                            BurstcobEXT.SelectedIndex = 0
+                        ElseIf StringTemp = "NEG" Then
+                            BurstcobEXT.SelectedIndex = 1
+                        End If
+                        ChBurst.SourceEXT = BurstcobEXT.Text
+                    Case 2
+                        AFG.SendCMD(Channel & "burst:trig:sour MAN")
+                        ChBurst.Source = "MAN"
+                        BurstnumPeriod.Enabled = False
+                        BurstcobPeriod.Enabled = False
+                        BurstnumDelay.Enabled = True
+                        BurstcobDelay.Enabled = True
+                        BurstcobEXT.Visible = False
+                        AFG.SendQuery(Channel & "burs:trig:del?", StringTemp)
+                        BurstcobDelay.SelectedIndex = 3
+                        BurstnumDelay.Value = Val(StringTemp)
+                        ChBurst.Delay = Val(StringTemp)
+                        AFG.Delay(200)
+                End Select
+                If TabControl1.SelectedIndex = 0 Then Burst1 = ChBurst Else Burst2 = ChBurst
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -313,14 +321,18 @@ Partial Class MDIParentForm
         Dim temp As String = ""
         If IsSendOK = True Then
             IsSendOK = False
-            AFG.SendCMD("Source1:freq " & CStr(CDbl(Ch1FreqNum.Value) * FreqUnit))
-            AFG.Delay(100)
-            AFG.SendQuery("sour1:freq?", temp)
-            ' The displayed value is the instrument's reply divided by FreqUnit. With FreqUnit
-            ' 1000, typing 2.5 sends 2500 and shows 2500 / 1000 = 2.5. A reply that is outside the
-            ' control's Minimum or Maximum throws.
-            Ch1FreqNum.Value = Val(temp) / FreqUnit
-            ChannelOne.Freq = Val(temp)
+            Try
+                AFG.SendCMD("Source1:freq " & CStr(CDbl(Ch1FreqNum.Value) * FreqUnit))
+                AFG.Delay(100)
+                AFG.SendQuery("sour1:freq?", temp)
+                ' The displayed value is the instrument's reply divided by FreqUnit. With FreqUnit
+                ' 1000, typing 2.5 sends 2500 and shows 2500 / 1000 = 2.5. A reply that is outside
+                ' the control's Minimum or Maximum throws.
+                Ch1FreqNum.Value = Val(temp) / FreqUnit
+                ChannelOne.Freq = Val(temp)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -328,14 +340,18 @@ Partial Class MDIParentForm
     Private Sub Ch1PhaseNum_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ch1PhaseNum.ValueChanged
         If IsSendOK = True Then
             IsSendOK = False
-            AFG.SendCMD("source1:phase " & CStr(Ch1PhaseNum.Value))
-            AFG.Delay(100)
-            Dim temp As String = ""
-            AFG.SendQuery("sour1:phase?", temp)
-            ' Replaces the typed value with the instrument's reply, so the control and
-            ' ChannelOne.Phase match the instrument.
-            Ch1PhaseNum.Value = Val(temp)
-            ChannelOne.Phase = Ch1PhaseNum.Value
+            Try
+                AFG.SendCMD("source1:phase " & CStr(Ch1PhaseNum.Value))
+                AFG.Delay(100)
+                Dim temp As String = ""
+                AFG.SendQuery("sour1:phase?", temp)
+                ' Replaces the typed value with the instrument's reply, so the control and
+                ' ChannelOne.Phase match the instrument.
+                Ch1PhaseNum.Value = Val(temp)
+                ChannelOne.Phase = Ch1PhaseNum.Value
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -412,13 +428,17 @@ Partial Class MDIParentForm
         Dim temp As String = ""
         If IsSendOK = True Then
             IsSendOK = False
+            Try
 
-            ' An amplitude of 2 shown in entry 3 reads 2000, and 2000 × 0.001 sends 2.
-            AFG.SendCMD("Source1:amp " & CStr(CSng(Ch1AmplNum.Value) * AmplUnitcount))
-            AFG.Delay(100)
-            AFG.SendQuery("sour1:amp?", temp)
-            Ch1AmplNum.Value = Val(temp) / AmplUnitcount
-            ChannelOne.Ampl = Val(temp)
+                ' An amplitude of 2 shown in entry 3 reads 2000, and 2000 × 0.001 sends 2.
+                AFG.SendCMD("Source1:amp " & CStr(CSng(Ch1AmplNum.Value) * AmplUnitcount))
+                AFG.Delay(100)
+                AFG.SendQuery("sour1:amp?", temp)
+                Ch1AmplNum.Value = Val(temp) / AmplUnitcount
+                ChannelOne.Ampl = Val(temp)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub
@@ -426,13 +446,18 @@ Partial Class MDIParentForm
     Private Sub Ch1DCNum_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ch1DCNum.ValueChanged
         If IsSendOK = True Then
             IsSendOK = False
-            AFG.SendCMD("source1:dco " & CStr(Ch1DCNum.Value))
-            AFG.Delay(100)
-            Dim temp As String = ""
-            AFG.SendQuery("sour1:dco?", temp)
-            ' Same read-back rule as phase: the offset shown and stored is the instrument's reply.
-            Ch1DCNum.Value = Val(temp)
-            ChannelOne.Offset = Val(temp)
+            Try
+                AFG.SendCMD("source1:dco " & CStr(Ch1DCNum.Value))
+                AFG.Delay(100)
+                Dim temp As String = ""
+                AFG.SendQuery("sour1:dco?", temp)
+                ' Same read-back rule as phase: the offset shown and stored is the instrument's
+                ' reply.
+                Ch1DCNum.Value = Val(temp)
+                ChannelOne.Offset = Val(temp)
+            Catch ex As Exception
+                MsgBox("Error Occured. Error=" & vbTab & Err.Number & " , " & Err.Description)
+            End Try
             IsSendOK = True
         End If
     End Sub

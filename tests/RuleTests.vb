@@ -92,12 +92,13 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub ModulationTypeKeepsWorkingAfterASendFails()
+    Public Sub HandlersKeepWorkingAfterASendFails()
         Connect()
         Main.TabControl2.SelectedIndex = 1
         Connect(Port & "missing")
         For Each type As Integer In {1, 2}
             Assert.True(Modal(Of Form)(Sub() Main.ModcobType.SelectedIndex = type, Sub(box) box.Close()))
+            Assert.True(Modal(Of Form)(Sub() Main.Ch1FreqNum.Value = type * 100, Sub(box) box.Close()))
         Next
         Assert.Equal(Cursors.Default, Main.Cursor)
     End Sub
