@@ -165,18 +165,18 @@ Partial Public Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             ' Start and length are sent together as one "start,length" pair.
-            AFG.SendCMD(Channel & "ARB:OUTP " & ARBnumStarr.Value & "," & ARBnumLength.Value)
+            AFG.SendCMD(Channel & "ARB:OUTP " & ARBnumStart.Value & "," & ARBnumLength.Value)
             IsSendOK = True
         End If
     End Sub
 
-    Private Sub ARBnumStarr_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ARBnumStarr.ValueChanged
+    Private Sub ARBnumStart_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ARBnumStart.ValueChanged
         ' This only records the start, without the guard and without sending. It reaches the
         ' instrument only through the OUTP button.
         If TabControl1.SelectedIndex = 0 Then
-            ARB1.ARBStart = ARBnumStarr.Value
+            ARB1.ARBStart = ARBnumStart.Value
         Else
-            ARB2.ARBStart = ARBnumStarr.Value
+            ARB2.ARBStart = ARBnumStart.Value
         End If
     End Sub
 

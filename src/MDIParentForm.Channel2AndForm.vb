@@ -85,7 +85,7 @@ Partial Public Class MDIParentForm
 #End Region
 
 
-#Region "ch2 Evens"
+#Region "ch2 Events"
 
     '''''''''WAVEFORM selectedindexchanged ''''''''''
     Private Sub CH2cobWaveform_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CH2cobWaveform.SelectedIndexChanged
@@ -504,7 +504,7 @@ Partial Public Class MDIParentForm
         ARBnumFREQ.Region = numRegion
         ARBnumLength.Region = numRegion
         ARBnumRate.Region = numRegion
-        ARBnumStarr.Region = numRegion
+        ARBnumStart.Region = numRegion
 
         ' The tabs and command menu stay disabled until a connection is made.
         TabControl1.Enabled = False '''     before connect is false   '''

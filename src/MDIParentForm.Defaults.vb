@@ -202,7 +202,7 @@ Partial Public Class MDIParentForm
         ARBnumRate.Value = ARB1.ARBRate
         '###Max Value
         '120000
-        ARBnumStarr.Value = ARB1.ARBStart
+        ARBnumStart.Value = ARB1.ARBStart
         '###
         ARBnumLength.Value = ARB1.ARBLength
 
@@ -228,7 +228,7 @@ Partial Public Class MDIParentForm
         ARBnumRate.Value = ARB2.ARBRate
         '###Max Value
         '120000
-        ARBnumStarr.Value = ARB2.ARBStart
+        ARBnumStart.Value = ARB2.ARBStart
         '###
         ARBnumLength.Value = ARB2.ARBLength
 

@@ -27,7 +27,7 @@ Partial Class MDIParentForm
         Me.WaveformMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.SineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SquareToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PulseleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PulseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RampToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NoiseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ARBToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -116,7 +116,7 @@ Partial Class MDIParentForm
         Me.ARBcobRate = New System.Windows.Forms.ComboBox()
         Me.ARBnumRate = New System.Windows.Forms.NumericUpDown()
         Me.ARBnumLength = New System.Windows.Forms.NumericUpDown()
-        Me.ARBnumStarr = New System.Windows.Forms.NumericUpDown()
+        Me.ARBnumStart = New System.Windows.Forms.NumericUpDown()
         Me.Label28 = New System.Windows.Forms.Label()
         Me.Label29 = New System.Windows.Forms.Label()
         Me.Label30 = New System.Windows.Forms.Label()
@@ -182,7 +182,7 @@ Partial Class MDIParentForm
         CType(Me.ARBnumFREQ, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ARBnumRate, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ARBnumLength, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ARBnumStarr, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ARBnumStart, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl1.SuspendLayout()
         Me.Channel1.SuspendLayout()
         CType(Me.ch1DutySymmNum, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -307,7 +307,7 @@ Partial Class MDIParentForm
         '
         'WaveformMenu
         '
-        Me.WaveformMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SineToolStripMenuItem, Me.SquareToolStripMenuItem, Me.PulseleToolStripMenuItem, Me.RampToolStripMenuItem, Me.NoiseToolStripMenuItem, Me.ARBToolStripMenuItem})
+        Me.WaveformMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SineToolStripMenuItem, Me.SquareToolStripMenuItem, Me.PulseToolStripMenuItem, Me.RampToolStripMenuItem, Me.NoiseToolStripMenuItem, Me.ARBToolStripMenuItem})
         Me.WaveformMenu.ForeColor = System.Drawing.Color.Black
         Me.WaveformMenu.Name = "WaveformMenu"
         Me.WaveformMenu.Size = New System.Drawing.Size(89, 20)
@@ -325,11 +325,11 @@ Partial Class MDIParentForm
         Me.SquareToolStripMenuItem.Size = New System.Drawing.Size(124, 22)
         Me.SquareToolStripMenuItem.Text = "Square"
         '
-        'PulseleToolStripMenuItem
+        'PulseToolStripMenuItem
         '
-        Me.PulseleToolStripMenuItem.Name = "PulseleToolStripMenuItem"
-        Me.PulseleToolStripMenuItem.Size = New System.Drawing.Size(124, 22)
-        Me.PulseleToolStripMenuItem.Text = "Pulse"
+        Me.PulseToolStripMenuItem.Name = "PulseToolStripMenuItem"
+        Me.PulseToolStripMenuItem.Size = New System.Drawing.Size(124, 22)
+        Me.PulseToolStripMenuItem.Text = "Pulse"
         '
         'RampToolStripMenuItem
         '
@@ -1216,7 +1216,7 @@ Partial Class MDIParentForm
         Me.ARB.Controls.Add(Me.ARBcobRate)
         Me.ARB.Controls.Add(Me.ARBnumRate)
         Me.ARB.Controls.Add(Me.ARBnumLength)
-        Me.ARB.Controls.Add(Me.ARBnumStarr)
+        Me.ARB.Controls.Add(Me.ARBnumStart)
         Me.ARB.Controls.Add(Me.Label28)
         Me.ARB.Controls.Add(Me.Label29)
         Me.ARB.Controls.Add(Me.Label30)
@@ -1304,15 +1304,15 @@ Partial Class MDIParentForm
         Me.ARBnumLength.TabIndex = 23
         Me.ARBnumLength.Value = New Decimal(New Integer() {2, 0, 0, 0})
         '
-        'ARBnumStarr
+        'ARBnumStart
         '
-        Me.ARBnumStarr.Increment = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.ARBnumStarr.InterceptArrowKeys = False
-        Me.ARBnumStarr.Location = New System.Drawing.Point(81, 76)
-        Me.ARBnumStarr.Maximum = New Decimal(New Integer() {-1004630016, 5820, 0, 0})
-        Me.ARBnumStarr.Name = "ARBnumStarr"
-        Me.ARBnumStarr.Size = New System.Drawing.Size(97, 20)
-        Me.ARBnumStarr.TabIndex = 22
+        Me.ARBnumStart.Increment = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.ARBnumStart.InterceptArrowKeys = False
+        Me.ARBnumStart.Location = New System.Drawing.Point(81, 76)
+        Me.ARBnumStart.Maximum = New Decimal(New Integer() {-1004630016, 5820, 0, 0})
+        Me.ARBnumStart.Name = "ARBnumStart"
+        Me.ARBnumStart.Size = New System.Drawing.Size(97, 20)
+        Me.ARBnumStart.TabIndex = 22
         '
         'Label28
         '
@@ -1830,7 +1830,7 @@ Partial Class MDIParentForm
         CType(Me.ARBnumFREQ, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ARBnumRate, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ARBnumLength, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ARBnumStarr, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ARBnumStart, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControl1.ResumeLayout(False)
         Me.Channel1.ResumeLayout(False)
         Me.Channel1.PerformLayout()

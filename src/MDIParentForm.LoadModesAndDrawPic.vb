@@ -307,15 +307,14 @@ Partial Public Class MDIParentForm
     ''' </summary>
     Public Sub DrawPic(ByVal Pic As Graphics, ByVal CH As Integer)
         Dim PreCursor As Cursor
-        ' This Freq is a local Integer that hides the String field of the same name. In this
-        ' routine it is the vertical span of the trace in canvas units, not a frequency.
-        Dim Freq, Xbase, Yinterval, Xinterval As Integer
+        ' Yspan is the vertical span of the trace in canvas units.
+        Dim Yspan, Xbase, Yinterval, Xinterval As Integer
         Dim Br As Brush
         Dim myPen As New Pen(Color.Black)
         Dim FontSize As Integer = 11
         Dim Ratio As Double = 0.12
         Dim Ms As Double
-        Dim mFonT As Font
+        Dim mFont As Font
         Dim LY, myY As Double
         Dim buf As Double
         Dim mPoints() As Point, mLines() As Point
@@ -325,14 +324,14 @@ Partial Public Class MDIParentForm
             'Change to Wait Cursor
             PreCursor = Me.Cursor
             Me.Cursor = Cursors.WaitCursor
-            Freq = 1000
+            Yspan = 1000
             Xinterval = 4000  'pic1
             Yinterval = 500  'pic1
             Xbase = 0        'pic1
 
             ' Guards against a zero span. Exit Sub inside Try still runs Finally, so the cursor is
             ' restored.
-            If Freq = 0 Or Xinterval = 0 Then Exit Sub
+            If Yspan = 0 Or Xinterval = 0 Then Exit Sub
             'Result Buffer
             ReDim Pts(3999)
             'Constructing the MyCanvas with on Picture's Height/Width Ratio
@@ -348,17 +347,17 @@ Partial Public Class MDIParentForm
                 FontSize = 11 * buf
             End If
             If FontSize < 4 Then FontSize = 4
-            mFonT = New Font("Arial", FontSize)
+            mFont = New Font("Arial", FontSize)
             ReDim mPoints(3999)
             MP = New MyCanvas(Pic1.Width, Pic1.Height, Pic1.BackColor)
             MP.MyGraphic.Clear(Pic1.BackColor)
-            ' With Freq = 1000, Xinterval = 4000 and Ratio = 0.12, the canvas has left -384, width
+            ' With Yspan = 1000, Xinterval = 4000 and Ratio = 0.12, the canvas has left -384, width
             ' 4480, top 550 and height -1150. That leaves margin around the 0..4000 trace for the
             ' labels.
-            MP.CustomHeight = -1 * Freq * 1.15
+            MP.CustomHeight = -1 * Yspan * 1.15
             MP.CustomWidth = Xinterval * (Ratio + 1)
             MP.CustomLeft = -1 * Xinterval * 0.8 * Ratio
-            MP.CustomTop = Yinterval + Freq * 0.05
+            MP.CustomTop = Yinterval + Yspan * 0.05
             myPen.Color = Color.Yellow
             ' CH = 1 draws channel 1 and any other value draws channel 2. Duty and Symm are copied
             ' from that channel's own fields before FunctionGen runs.
@@ -368,13 +367,13 @@ Partial Public Class MDIParentForm
                 FunctionGen((CH1cobWaveform.Text))
 
                 Br = New SolidBrush(Color.Yellow)
-                MP.MyGraphic.DrawString("CH1", mFonT, Br, MP.CXtoPix(Xbase - Xinterval / 10), MP.CYtoPix(Yinterval + Freq / 20))
+                MP.MyGraphic.DrawString("CH1", mFont, Br, MP.CXtoPix(Xbase - Xinterval / 10), MP.CYtoPix(Yinterval + Yspan / 20))
             Else
                 Duty = ch2Duty
                 Symm = ch2Symm
                 FunctionGen((CH2cobWaveform.Text))
                 Br = New SolidBrush(Color.YellowGreen)
-                MP.MyGraphic.DrawString("CH2", mFonT, Br, MP.CXtoPix(Xbase - Xinterval / 10), MP.CYtoPix(Yinterval + Freq / 20))
+                MP.MyGraphic.DrawString("CH2", mFont, Br, MP.CXtoPix(Xbase - Xinterval / 10), MP.CYtoPix(Yinterval + Yspan / 20))
             End If
             ' Two points per sample, (i, y) and (i+1, y). DrawLines joins the end of each pair to
             ' the start of the next, so the trace is a staircase of flat steps with vertical
@@ -400,32 +399,32 @@ Partial Public Class MDIParentForm
                 myPen.DashStyle = Drawing2D.DashStyle.Dot
                 ' The dotted DC offset line lies at y = 0 (500 - 1000 + 500), halfway between the
                 ' trace top at 500 and bottom at -500.
-                LY = Yinterval - Freq + Freq / 2
+                LY = Yinterval - Yspan + Yspan / 2
                 MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(Xbase - Xinterval / 20), MP.CYtoPix(LY), MP.CXtoPix(Xinterval + Xbase + Xinterval / 20), MP.CYtoPix(LY))
                 myPen.DashStyle = Drawing2D.DashStyle.Solid
                 'Cycle Line
-                myY = Yinterval - Freq - Freq / 10
+                myY = Yinterval - Yspan - Yspan / 10
                 MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(Xbase), MP.CYtoPix(myY), MP.CXtoPix((Xinterval + Xbase) / 3), MP.CYtoPix(myY))
                 MP.MyGraphic.DrawLine(myPen, MP.CXtoPix((Xinterval + Xbase) * 2 / 3), MP.CYtoPix(myY), MP.CXtoPix(Xinterval + Xbase), MP.CYtoPix(myY))
-                MP.MyGraphic.DrawString("1/FREQ", mFonT, Br, MP.CXtoPix((Xinterval + Xbase) * 2 / 5), MP.CYtoPix(Yinterval - Freq - Freq / 20))
+                MP.MyGraphic.DrawString("1/FREQ", mFont, Br, MP.CXtoPix((Xinterval + Xbase) * 2 / 5), MP.CYtoPix(Yinterval - Yspan - Yspan / 20))
                 LY = Xbase
                 ' The left tick runs from 250 down to about -667 and the right tick from -500 down
                 ' to about -667, so both cross the cycle line.
-                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq + Freq / 4), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq - Freq / 6))
+                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan + Yspan / 4), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan - Yspan / 6))
                 LY = Xbase + Xinterval
-                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq - Freq / 6))
+                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan - Yspan / 6))
                 ' The amplitude bar at x = 4400 is split into 500..167 and -167..-500. "Ampl" sits
                 ' at 167 and "DC Offset" at 0, inside the gap.
                 LY = Xbase + Xinterval + Xinterval / 10
-                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq + Freq * 2 / 3))
-                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq + Freq * 1 / 3), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Freq))
-                MP.MyGraphic.DrawString("Ampl", mFonT, Br, MP.CXtoPix(Xbase + Xinterval + Xinterval / 15), MP.CYtoPix(Yinterval - Freq + Freq * 2 / 3))
-                MP.MyGraphic.DrawString("DC Offset", mFonT, Br, MP.CXtoPix(Xbase + Xinterval + Xinterval / 25), MP.CYtoPix(Yinterval - Freq + Freq / 2))
+                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan + Yspan * 2 / 3))
+                MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan + Yspan * 1 / 3), MP.CXtoPix(LY), MP.CYtoPix(Yinterval - Yspan))
+                MP.MyGraphic.DrawString("Ampl", mFont, Br, MP.CXtoPix(Xbase + Xinterval + Xinterval / 15), MP.CYtoPix(Yinterval - Yspan + Yspan * 2 / 3))
+                MP.MyGraphic.DrawString("DC Offset", mFont, Br, MP.CXtoPix(Xbase + Xinterval + Xinterval / 25), MP.CYtoPix(Yinterval - Yspan + Yspan / 2))
                 ' Short caps from x = 4267 to 4533 at 500 and -500 mark the ends of the amplitude
                 ' bar.
                 myY = Yinterval
                 MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(Xbase + Xinterval + Xinterval / 15), MP.CYtoPix(myY), MP.CXtoPix(Xbase + Xinterval + Xinterval / 7.5), MP.CYtoPix(myY))
-                myY = Yinterval - Freq
+                myY = Yinterval - Yspan
                 MP.MyGraphic.DrawLine(myPen, MP.CXtoPix(Xbase + Xinterval + Xinterval / 15), MP.CYtoPix(myY), MP.CXtoPix(Xbase + Xinterval + Xinterval / 7.5), MP.CYtoPix(myY))
             End If
             ' The whole image is built on the MyCanvas bitmap first and copied to Pic in one call.
@@ -438,7 +437,7 @@ Partial Public Class MDIParentForm
             ' as it is.
             If Not PreCursor Is Nothing Then Me.Cursor = PreCursor
             myPen.Dispose()
-            If Not mFonT Is Nothing Then mFonT.Dispose()
+            If Not mFont Is Nothing Then mFont.Dispose()
             If Not Br Is Nothing Then Br.Dispose()
         End Try
     End Sub

@@ -17,7 +17,7 @@ Partial Class MDIParentForm
     Friend WithEvents WaveformMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SquareToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PulseleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PulseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RampToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NoiseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpMenu As System.Windows.Forms.ToolStripMenuItem

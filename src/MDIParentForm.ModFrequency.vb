@@ -3,9 +3,6 @@ Imports System.Math
 Partial Public Class MDIParentForm
     Inherits System.Windows.Forms.Form
 
-#Region ""
-#End Region
-
 #Region "调制"
     ''' <summary>
     ''' Rescales the deviation field when its display unit changes, using the stored FM deviation or

@@ -2,9 +2,6 @@ Imports System.Math
 Partial Public Class MDIParentForm
     Inherits System.Windows.Forms.Form
 
-#Region "Fields"
-
-#End Region
 #Region "Control"
     ''' <summary>
     ''' Select1 and Select2 hold the mode each channel was last put in: 0 plain, 1 modulation, 2
@@ -351,7 +348,7 @@ Partial Public Class MDIParentForm
         End If
     End Sub
 
-    Private Sub PulseToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PulseleToolStripMenuItem.Click, PulseToolStripButton.Click
+    Private Sub PulseToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PulseToolStripMenuItem.Click, PulseToolStripButton.Click
         If IsConnect Then
             If IsSendOK Then
                 If TabControl1.SelectedIndex = 0 Then

@@ -59,7 +59,7 @@ Partial Public Class MDIParentForm
     Friend WithEvents ARBcobRate As System.Windows.Forms.ComboBox
     Friend WithEvents ARBnumRate As System.Windows.Forms.NumericUpDown
     Friend WithEvents ARBnumLength As System.Windows.Forms.NumericUpDown
-    Friend WithEvents ARBnumStarr As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ARBnumStart As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label28 As System.Windows.Forms.Label
     Friend WithEvents Label29 As System.Windows.Forms.Label
     Friend WithEvents Label30 As System.Windows.Forms.Label

@@ -53,7 +53,7 @@ Public Class JobTests
         Main.RampToolStripButton.PerformClick()
         Assert.Equal("RAMP", Query("sour2:func?"))
         Assert.Equal("SYMM", Main.ch2LabDutySymm.Text)
-        Main.PulseleToolStripMenuItem.PerformClick()
+        Main.PulseToolStripMenuItem.PerformClick()
         Assert.Equal("PULS", Query("sour2:func?"))
         Assert.True(Main.CH2cobWidth.Visible)
     End Sub
@@ -245,7 +245,7 @@ Public Class JobTests
         Assert.Equal({"300000", "500"}, {Query("sour1:freq?"), Query("sour1:arb:rate?")})
         Main.ARBnumFREQ.Value = 0
         Assert.Equal(0.0000005, CDbl(Main.ARBnumFREQ.Value), 12)
-        Main.ARBnumStarr.Value = 3
+        Main.ARBnumStart.Value = 3
         Main.ARBnumLength.Value = 10
         Main.buttOUTP.PerformClick()
         Assert.Equal("3,10", Query("sour1:arb:outp?"))
