@@ -188,8 +188,6 @@ Partial Class MDIParentForm
     End Sub
 
     Private Sub CH1cobWaveform_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CH1cobWaveform.SelectedIndexChanged
-        Dim Temp As String = ""
-        Dim limit As String = ""
         ' The cases test SelectedIndex minus 2, so case 0 is waveform entry 2 and case 1 is entry
         ' 3. Every ramp cap equals 1,000,000 after multiplying by FreqUnit, e.g. 1000 × 1000 in
         ' entry 3. Every pulse floor equals 0.0005, e.g. 0.5 × 0.001 in entry 1.

@@ -90,8 +90,6 @@ Partial Public Class MDIParentForm
     '''''''''WAVEFORM selectedindexchanged ''''''''''
     Private Sub CH2cobWaveform_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CH2cobWaveform.SelectedIndexChanged
 
-        Dim recivestr As String = ""
-        Dim strCMD As String = ""
         ' This clamping runs before the IsSendOK check. If the flag is True, changing Ch2FreqNum
         ' here triggers its handler and sends the clamped frequency.
         Select Case CH2cobWaveform.SelectedIndex '''change the parameter to adjust frequency'''

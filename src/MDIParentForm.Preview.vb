@@ -49,8 +49,6 @@ Partial Public Class MDIParentForm
     End Sub
 
     Private Sub FunctionGen(ByVal Waveform As String)
-        Dim Pwidth As Single = 2.64
-        Dim Vamp As Single = 1
         Dim i As Integer, angle As Double
 
         Try
@@ -68,23 +66,21 @@ Partial Public Class MDIParentForm
                         Pts(i) = Vp * Math.Sin(angle * Math.PI / 180) + Offset
                     Next
                 Case "pulse"
-                    Dim x As Double
                     For i = 0 To UBound(Pts)
                         ' Shifted by -45 degrees; the slope 2 × Vp / 90 reaches Vp after 45
                         ' degrees, so clipping turns the triangle into a trapezoid with flat tops.
                         angle = ((-45 + i * 1 * 360 / Pts.Length) Mod 360)
                         If angle < 0 Then angle = 360 + angle
-                        x = angle
-                        If (x >= 0 And x <= 90) Then
+                        If (angle >= 0 And angle <= 90) Then
                             Pts(i) = 2 * Vp / 90 * angle + Offset
                             If Pts(i) > Vp + Offset Then Pts(i) = Vp + Offset
                             If Pts(i) < -Vp + Offset Then Pts(i) = -Vp + Offset
 
-                        ElseIf (x >= 90 And x <= 270) Then
+                        ElseIf (angle >= 90 And angle <= 270) Then
                             Pts(i) = 4 * Vp - 2 * Vp / 90 * angle + Offset
                             If Pts(i) > Vp + Offset Then Pts(i) = Vp + Offset
                             If Pts(i) < -Vp + Offset Then Pts(i) = -Vp + Offset
-                        ElseIf (x >= 270 And x <= 360) Then
+                        ElseIf (angle >= 270 And angle <= 360) Then
                             Pts(i) = -8 * Vp + 2 * Vp / 90 * angle + Offset
                             If Pts(i) > Vp + Offset Then Pts(i) = Vp + Offset
                             If Pts(i) < -Vp + Offset Then Pts(i) = -Vp + Offset
@@ -96,13 +92,11 @@ Partial Public Class MDIParentForm
                     For i = 1 To UBound(Pts) - 1
                         angle = (i * 360 / Pts.Length) Mod 360
                         If angle < 0 Then angle = 360 + angle
-                        Dim x As Double
-                        x = angle
                         ' The -0.0000001 keeps a point exactly on the duty edge in the low range;
                         ' Duty 50 puts the edge at 180 degrees.
-                        If (x >= 0 And x <= Duty / 100 * 360 - 0.0000001) Then
+                        If (angle >= 0 And angle <= Duty / 100 * 360 - 0.0000001) Then
                             Pts(i) = Vp + Offset
-                        ElseIf (x >= Duty / 100 * 360 And x <= 360) Then
+                        ElseIf (angle >= Duty / 100 * 360 And angle <= 360) Then
                             Pts(i) = -Vp + Offset
                         End If
                     Next
@@ -113,17 +107,15 @@ Partial Public Class MDIParentForm
                         If angle < 0 Then angle = 360 + angle
                         ' Symm is in degrees; 0 would divide by zero below, so 0.18 is used.
                         If Symm = 0 Then Symm = 180 * 0.001
-                        Dim x As Double
-                        x = angle
                         ' Rises to Vp + Offset at Symm, falls to -Vp + Offset at 360 - Symm, then
                         ' climbs back to Offset at 360.
-                        If (x >= 0 And x <= Symm) Then
+                        If (angle >= 0 And angle <= Symm) Then
 
                             Pts(i) = Vp / (Symm) * angle + Offset
-                        ElseIf (x >= Symm And x <= 360 - Symm) Then
+                        ElseIf (angle >= Symm And angle <= 360 - Symm) Then
                             Pts(i) = (360 / (360 - 2 * Symm)) * Vp - (2 * Symm / (360 - 2 * Symm)) * Vp / (Symm) * angle + Offset
 
-                        ElseIf (x >= 360 - Symm And x <= 360) Then
+                        ElseIf (angle >= 360 - Symm And angle <= 360) Then
                             Pts(i) = -(360 / Symm) * Vp + Vp / (Symm) * angle + Offset
 
                         End If

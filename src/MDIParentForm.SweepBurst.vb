@@ -77,7 +77,6 @@ Partial Public Class MDIParentForm
 
 
     Private Sub SweepcobSource_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepcobSource.SelectedIndexChanged
-        Dim N As Integer
         If IsSendOK = True Then
             IsSendOK = False
             ' List order fixes the command: 0 IMM, 1 EXT, 2 MAN. Any other index, including -1,
@@ -95,7 +94,6 @@ Partial Public Class MDIParentForm
     End Sub
 
     Private Sub SweepcobType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepcobType.SelectedIndexChanged
-        Dim N As Integer
         If IsSendOK = True Then
             IsSendOK = False
             ' Index 0 sends LIN and 1 sends LOG. Reordering the list items swaps the spacing.
@@ -143,7 +141,6 @@ Partial Public Class MDIParentForm
     ''' box limits, the number shown and sweStartUnit change.
     ''' </summary>
     Private Sub SweepcobStart_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepcobStart.SelectedIndexChanged
-        Dim P1, P2, P3 As Integer
         If IsSendOK = True Then
             IsSendOK = False
             ' Limits are set before Value. NumericUpDown rejects a Value outside Minimum..Maximum
@@ -255,7 +252,6 @@ Partial Public Class MDIParentForm
     ''' then sweStopUnit.
     ''' </summary>
     Private Sub SweepcobStop_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepcobStop.SelectedIndexChanged
-        Dim P1, P2, P3 As Integer
         If IsSendOK = True Then
             IsSendOK = False
             Select Case SweepcobStop.SelectedIndex
@@ -361,7 +357,6 @@ Partial Public Class MDIParentForm
     ''' or seconds.
     ''' </summary>
     Private Sub SweepcobSWPTime_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepcobSWPTime.SelectedIndexChanged
-        Dim P1, P2, P3 As Integer
         If IsSendOK = True Then
             IsSendOK = False
             Select Case SweepcobSWPTime.SelectedIndex
@@ -433,7 +428,6 @@ Partial Public Class MDIParentForm
     ''' Same scheme as the start unit, applied to the marker box and sweMarkUnit.
     ''' </summary>
     Private Sub SweepcobMarker_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SweepcobMarker.SelectedIndexChanged
-        Dim P1, P2, P3 As Integer
         If IsSendOK = True Then
             IsSendOK = False
             Select Case SweepcobMarker.SelectedIndex
@@ -540,7 +534,6 @@ Partial Public Class MDIParentForm
 #Region "Burst"
 
     Private Sub BurstcobEXT_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BurstcobEXT.SelectedIndexChanged
-        Dim N As Integer
         If IsSendOK = True Then
             IsSendOK = False
             ' Index 0 sends POS and 1 sends NEG.
@@ -562,7 +555,6 @@ Partial Public Class MDIParentForm
     End Sub
 
     Private Sub BurstcobTrigOUT_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BurstcobTrigOUT.SelectedIndexChanged
-        Dim N As Integer
         If IsSendOK = True Then
             IsSendOK = False
             Select Case BurstcobTrigOUT.SelectedIndex
@@ -666,7 +658,6 @@ Partial Public Class MDIParentForm
     ''' holds a period of 500 s in us.
     ''' </summary>
     Private Sub BurstcobPeriod_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BurstcobPeriod.SelectedIndexChanged
-        Dim P1, P2 As Integer
         If IsSendOK = True Then
             IsSendOK = False
 
