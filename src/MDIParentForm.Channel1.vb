@@ -320,7 +320,7 @@ Partial Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             Try
-                AFG.SendCMD("Source1:freq " & CStr(CDbl(Ch1FreqNum.Value) * FreqUnit))
+                AFG.SendCMD("Source1:freq " & Ch1FreqNum.Value * FreqUnit)
                 AFG.Delay(100)
                 AFG.SendQuery("sour1:freq?", temp)
                 ' The displayed value is the instrument's reply divided by FreqUnit. With FreqUnit
@@ -339,7 +339,7 @@ Partial Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             Try
-                AFG.SendCMD("source1:phase " & CStr(Ch1PhaseNum.Value))
+                AFG.SendCMD("source1:phase " & Ch1PhaseNum.Value)
                 AFG.Delay(100)
                 Dim temp As String = ""
                 AFG.SendQuery("sour1:phase?", temp)
@@ -429,7 +429,7 @@ Partial Class MDIParentForm
             Try
 
                 ' An amplitude of 2 shown in entry 3 reads 2000, and 2000 × 0.001 sends 2.
-                AFG.SendCMD("Source1:amp " & CStr(CSng(Ch1AmplNum.Value) * AmplUnitcount))
+                AFG.SendCMD("Source1:amp " & Ch1AmplNum.Value * AmplUnitcount)
                 AFG.Delay(100)
                 AFG.SendQuery("sour1:amp?", temp)
                 Ch1AmplNum.Value = Val(temp) / AmplUnitcount
@@ -445,7 +445,7 @@ Partial Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             Try
-                AFG.SendCMD("source1:dco " & CStr(Ch1DCNum.Value))
+                AFG.SendCMD("source1:dco " & Ch1DCNum.Value)
                 AFG.Delay(100)
                 Dim temp As String = ""
                 AFG.SendQuery("sour1:dco?", temp)

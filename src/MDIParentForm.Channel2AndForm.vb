@@ -54,8 +54,8 @@ Partial Public Class MDIParentForm
                 If CH1cobWaveform.SelectedIndex = 1 Then '''''SQUARE'''''
 
                     AFG.SendCMD("source1:squ:dcyc " & ch1DutySymmNum.Value)
-                    ch1Duty = Convert.ToDouble(ch1DutySymmNum.Value)
-                    ChannelOne.SquDuty = Convert.ToDouble(ch1DutySymmNum.Value)
+                    ch1Duty = ch1DutySymmNum.Value
+                    ChannelOne.SquDuty = ch1DutySymmNum.Value
 
                 ElseIf CH1cobWaveform.SelectedIndex = 3 Then '''''''PLUSE'''''''
                     AFG.SendCMD("source1:pulse:width " & Convert.ToSingle(ch1DutySymmNum.Value) * WidthUnit1)
@@ -69,8 +69,8 @@ Partial Public Class MDIParentForm
 
                 Else
                     AFG.SendCMD("source1:ramp:symm " & ch1DutySymmNum.Value)
-                    ch1Symm = Convert.ToDouble(ch1DutySymmNum.Value)
-                    ChannelOne.RampSYMM = Convert.ToDouble(ch1DutySymmNum.Value)
+                    ch1Symm = ch1DutySymmNum.Value
+                    ChannelOne.RampSYMM = ch1DutySymmNum.Value
                 End If
 
                 DrawPic(Pic1.CreateGraphics(), 1)
@@ -99,19 +99,19 @@ Partial Public Class MDIParentForm
                     ' Each limit is 1 MHz written in the selected unit: 1e12 µHz, 1e9 mHz, 1e6 Hz,
                     ' 1000 kHz or 1 MHz.
                     Case 0
-                        If Convert.ToDouble(Ch2FreqNum.Value) > 1000000000000 Then
+                        If Ch2FreqNum.Value > 1000000000000 Then
                             Ch2FreqNum.Value = 1000000000000
                         End If
                     Case 1
-                        If Convert.ToDouble(Ch2FreqNum.Value) > 1000000000000 / 1000 Then
+                        If Ch2FreqNum.Value > 1000000000000 / 1000 Then
                             Ch2FreqNum.Value = 1000000000000 / 1000
                         End If
                     Case 2
-                        If Convert.ToDouble(Ch2FreqNum.Value) > 1000000000000 / 1000000 Then
+                        If Ch2FreqNum.Value > 1000000000000 / 1000000 Then
                             Ch2FreqNum.Value = 1000000000000 / 1000000
                         End If
                     Case 3
-                        If Convert.ToDouble(Ch2FreqNum.Value) > 1000000000000 / 1000000000 Then
+                        If Ch2FreqNum.Value > 1000000000000 / 1000000000 Then
                             Ch2FreqNum.Value = 1000000000000 / 1000000000
                         End If
                     Case 4
@@ -127,19 +127,19 @@ Partial Public Class MDIParentForm
                             Ch2FreqNum.Value = 500
                         End If
                     Case 1
-                        If Convert.ToDouble(Ch2FreqNum.Value) < 500 / 1000 Then
+                        If Ch2FreqNum.Value < 500 / 1000 Then
                             Ch2FreqNum.Value = 500 / 1000
                         End If
                     Case 2
-                        If Convert.ToDouble(Ch2FreqNum.Value) < 500 / 1000000 Then
+                        If Ch2FreqNum.Value < 500 / 1000000 Then
                             Ch2FreqNum.Value = 500 / 1000 / 1000
                         End If
                     Case 3
-                        If Convert.ToDouble(Ch2FreqNum.Value) < 500 / 1000 / 1000 / 1000 Then
+                        If Ch2FreqNum.Value < 500 / 1000 / 1000 / 1000 Then
                             Ch2FreqNum.Value = 500 / 1000 / 1000 / 1000
                         End If
                     Case 4
-                        If Convert.ToDouble(Ch2FreqNum.Value) < 500 / 1000000000000 Then
+                        If Ch2FreqNum.Value < 500 / 1000000000000 Then
                             Ch2FreqNum.Value = 500 / 1000 / 1000 / 1000 / 1000
                         End If
                 End Select
@@ -214,7 +214,7 @@ Partial Public Class MDIParentForm
             Try
 
                 ' Convert to the unit in AFG after change'
-                AFG.SendCMD("Source2:freq " & Convert.ToDouble(Ch2FreqNum.Value) * FreqUnit2)
+                AFG.SendCMD("Source2:freq " & Ch2FreqNum.Value * FreqUnit2)
                 ' Wait 100 ms before querying. The read-back replaces the typed value, so the box
                 ' and ChannelTwo.Freq hold what the instrument accepted.
                 AFG.Delay(100)
@@ -280,7 +280,7 @@ Partial Public Class MDIParentForm
         If IsSendOK Then
             IsSendOK = False
             Try
-                AFG.SendCMD("Source2:amp " & Convert.ToSingle(Ch2AmplNum.Value) * AmplUnitcount2) ' Convert to the unit in AFG after change'
+                AFG.SendCMD("Source2:amp " & Ch2AmplNum.Value * AmplUnitcount2) ' Convert to the unit in AFG after change'
                 AFG.Delay(100)
                 AFG.SendQuery("sour2:amp?", recivestr)
                 Ch2AmplNum.Value = Val(recivestr) / AmplUnitcount2
@@ -420,8 +420,8 @@ Partial Public Class MDIParentForm
                 If CH2cobWaveform.SelectedIndex = 1 Then '''''SQUARE'''''
 
                     AFG.SendCMD("source2:squ:dcyc " & ch2DutySymmNum.Value)
-                    ch2Duty = Convert.ToDouble(ch2DutySymmNum.Value)
-                    ChannelTwo.SquDuty = Convert.ToDouble(ch2DutySymmNum.Value)
+                    ch2Duty = ch2DutySymmNum.Value
+                    ChannelTwo.SquDuty = ch2DutySymmNum.Value
 
                 ElseIf CH2cobWaveform.SelectedIndex = 3 Then '''''''PLUSE'''''''
 
@@ -433,8 +433,8 @@ Partial Public Class MDIParentForm
                     ChannelTwo.PulseWidth = Val(recivestr)
                 Else
                     AFG.SendCMD("source2:ramp:symm " & ch2DutySymmNum.Value)
-                    ch2Symm = Convert.ToDouble(ch2DutySymmNum.Value)
-                    ChannelTwo.RampSYMM = Convert.ToDouble(ch2DutySymmNum.Value)
+                    ch2Symm = ch2DutySymmNum.Value
+                    ChannelTwo.RampSYMM = ch2DutySymmNum.Value
                 End If
 
                 DrawPic(Pic2.CreateGraphics(), 2)

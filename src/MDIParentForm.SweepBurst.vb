@@ -27,7 +27,7 @@ Partial Public Class MDIParentForm
                 ' Sends the typed stop frequency, then reads back the value the instrument actually
                 ' holds. The box and the stored setting then show the accepted value, not the typed
                 ' one.
-                AFG.SendCMD(Channel + "freq:stop " & Convert.ToDouble(SweepnumStop.Value) * sweStopUnit)
+                AFG.SendCMD(Channel + "freq:stop " & SweepnumStop.Value * sweStopUnit)
 
                 If Me.TabControl1.SelectedIndex = 0 Then
                     ' Waits 100 ms so the instrument has applied the stop frequency before it is
@@ -63,13 +63,13 @@ Partial Public Class MDIParentForm
             IsSendOK = False
             ' The value passes through Single, so it keeps only about 7 significant digits before
             ' it is sent and stored.
-            AFG.SendCMD(Channel + "sweep:time " & Convert.ToSingle(SweepnumSWPTime.Value) * sweTimeUnit)
+            AFG.SendCMD(Channel + "sweep:time " & SweepnumSWPTime.Value * sweTimeUnit)
 
             If Me.TabControl1.SelectedIndex = 0 Then
                 ' The stored time is the computed value, not a read-back from the instrument.
-                Sweep1.SweepTime = Convert.ToSingle(SweepnumSWPTime.Value) * sweTimeUnit
+                Sweep1.SweepTime = SweepnumSWPTime.Value * sweTimeUnit
             Else
-                Sweep2.SweepTime = Convert.ToSingle(SweepnumSWPTime.Value) * sweTimeUnit
+                Sweep2.SweepTime = SweepnumSWPTime.Value * sweTimeUnit
             End If
             IsSendOK = True
         End If
@@ -114,7 +114,7 @@ Partial Public Class MDIParentForm
                 Dim ans As String
                 ' Same send, wait and read-back sequence as for the stop frequency, using
                 ' freq:start.
-                AFG.SendCMD(Channel + "freq:start " & Convert.ToDouble(SweepnumStart.Value) * sweStartUnit)
+                AFG.SendCMD(Channel + "freq:start " & SweepnumStart.Value * sweStartUnit)
                 If Me.TabControl1.SelectedIndex = 0 Then
                     AFG.Delay(100)
                     ans = ""
@@ -412,12 +412,12 @@ Partial Public Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             ' Marker frequency is sent in MHz like start and stop but is not read back.
-            AFG.SendCMD(Channel + "mark:freq " & Convert.ToDouble(SweepnumMarker.Value) * sweMarkUnit)
+            AFG.SendCMD(Channel + "mark:freq " & SweepnumMarker.Value * sweMarkUnit)
 
             If Me.TabControl1.SelectedIndex = 0 Then
-                Sweep1.Marker = Convert.ToDouble(SweepnumMarker.Value) * sweMarkUnit
+                Sweep1.Marker = SweepnumMarker.Value * sweMarkUnit
             Else
-                Sweep2.Marker = Convert.ToDouble(SweepnumMarker.Value) * sweMarkUnit
+                Sweep2.Marker = SweepnumMarker.Value * sweMarkUnit
             End If
             IsSendOK = True
         End If
@@ -643,11 +643,11 @@ Partial Public Class MDIParentForm
         If IsSendOK = True Then
             IsSendOK = False
             ' Sends the period in seconds: 500 shown in ms gives 500 * 10^-3 = 0.5.
-            AFG.SendCMD(Channel + "burst:int:per " & Convert.ToSingle(BurstnumPeriod.Value) * burPerUnit)
+            AFG.SendCMD(Channel + "burst:int:per " & BurstnumPeriod.Value * burPerUnit)
             If TabControl1.SelectedIndex = 0 Then
-                Burst1.Period = Convert.ToSingle(BurstnumPeriod.Value) * burPerUnit
+                Burst1.Period = BurstnumPeriod.Value * burPerUnit
             Else
-                Burst2.Period = Convert.ToSingle(BurstnumPeriod.Value) * burPerUnit
+                Burst2.Period = BurstnumPeriod.Value * burPerUnit
             End If
             IsSendOK = True
         End If
@@ -709,11 +709,11 @@ Partial Public Class MDIParentForm
             IsSendOK = False
             ' burDelUnit is assigned nowhere in this class, so the delay sent is the shown value
             ' times its current value.
-            AFG.SendCMD(Channel + "burst:trig:del " & Convert.ToSingle(BurstnumDelay.Value) * burDelUnit)
+            AFG.SendCMD(Channel + "burst:trig:del " & BurstnumDelay.Value * burDelUnit)
             If TabControl1.SelectedIndex = 0 Then
-                Burst1.Delay = Convert.ToSingle(BurstnumDelay.Value) * burDelUnit
+                Burst1.Delay = BurstnumDelay.Value * burDelUnit
             Else
-                Burst2.Delay = Convert.ToSingle(BurstnumDelay.Value) * burDelUnit
+                Burst2.Delay = BurstnumDelay.Value * burDelUnit
             End If
             IsSendOK = True
         End If
