@@ -6,10 +6,9 @@ Partial Public Class MDIParentForm
 #Region "Preventing the form being maximised over the MenuStrip"
     '##This section prevents the form being maximised over the MenuStrip
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
-        ' 2 is HTCAPTION and &HA3 is WM_NCLBUTTONDBLCLK, so only a double-click on the title bar
-        ' is swallowed. The maximise button, the system menu and every other message still reach
-        ' MyBase.WndProc.
-        If m.WParam.ToInt64 = 2 Then ' Is the click on the title bar?
+        ' &HA3 is WM_NCLBUTTONDBLCLK, so only a double-click on the title bar is swallowed. The
+        ' maximise button, the system menu and every other message still reach MyBase.WndProc.
+        If m.WParam.ToInt64 = HTCAPTION Then ' Is the click on the title bar?
             If m.Msg = &HA3 Then
                 ' If a double-click, cancel it. The form remains in its current state.
                 Return
